@@ -132,6 +132,20 @@ Public Class Form1_Autoreg
 
     End Sub
 
+    Private Sub TworzTabele(ByVal filename As String)
+        WypelnijDane(DataGridView1, dane, CzytajLiczby(filename))
+    End Sub
+
+    Private Sub TworzTabele_MT4(ByVal filename As String)
+        For Each slupek As Double() In CzytajMT4(filename, ListaDat)
+            open1.Add(slupek(0))
+            hight1.Add(slupek(1))
+            low1.Add(slupek(2))
+            close1.Add(slupek(3))
+        Next
+        WypelnijDane(DataGridView1, dane, close1)
+    End Sub
+
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
 
@@ -1197,7 +1211,7 @@ Public Class Form1_Autoreg
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
-        Form3_Autoreg.Show()
+        Form3_Autoreg.Show(Me)
 
     End Sub
 
@@ -1957,14 +1971,14 @@ Public Class Form1_Autoreg
     End Sub
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
-        info.Show()
+        Form4_Autoreg.Show()
     End Sub
 
 
     Private Sub Form1_Autoreg_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         Form1.ruznicowany = False
         Me.Enabled = False
-        info.Show()
+        Form4_Autoreg.Show()
 
     End Sub
 

@@ -93,6 +93,14 @@ Public Class Form1_Ma
         Button12.Enabled = True
     End Sub
 
+    Private Sub TworzTabele(ByVal filename As String)
+        WypelnijDane(DataGridView1, dane, CzytajLiczby(filename))
+    End Sub
+
+    Private Sub TworzTabele_MT4(ByVal filename As String)
+        WypelnijDane(DataGridView1, dane, CzytajMT4(filename, ListaDat).Select(Function(slupek) slupek(3)))
+    End Sub
+
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' The text is converted to Integer implicitly. Button4 needs an order of at least 1 for
         ' its lag columns and normal equations.
@@ -765,7 +773,7 @@ Public Class Form1_Ma
     End Function
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Form3_Autoreg.Show()
+        Form3_Autoreg.Show(Me)
     End Sub
 
     ''' <summary>
@@ -1262,7 +1270,7 @@ Public Class Form1_Ma
     End Sub
 
     Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
-        Test_ma.dane = dane
-        Test_ma.Show()
+        Test_ar.dane = dane
+        Test_ar.Show()
     End Sub
 End Class
