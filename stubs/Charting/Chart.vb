@@ -55,23 +55,24 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             MyBase.OnPaint(e)
-            Dim widoczne = Series.Where(Function(s) s.Enabled AndAlso s.Points.Count > 0).ToList()
-            If widoczne.Count = 0 OrElse ChartAreas.Count = 0 Then Return
-            Dim minX = widoczne.Min(Function(s) s.Points.Min(Function(p) p.XValue))
-            Dim maxX = widoczne.Max(Function(s) s.Points.Max(Function(p) p.XValue))
+            Dim punkty = Series.Where(Function(s) s.Enabled).SelectMany(Function(s) s.Points).
+                Where(Function(p) Not Double.IsNaN(p.YValues(0)) AndAlso Not Double.IsInfinity(p.YValues(0))).ToList()
+            Dim rysowane As New HashSet(Of DataPoint)(punkty)
+            If punkty.Count = 0 OrElse ChartAreas.Count = 0 Then Return
+            Dim minX = punkty.Min(Function(p) p.XValue)
+            Dim maxX = punkty.Max(Function(p) p.XValue)
             Dim os = ChartAreas(0).AxisY
-            Dim minY = If(Double.IsNaN(os.Minimum), widoczne.Min(Function(s) s.Points.Min(Function(p) p.YValues(0))), os.Minimum)
-            Dim maxY = If(Double.IsNaN(os.Maximum), widoczne.Max(Function(s) s.Points.Max(Function(p) p.YValues(0))), os.Maximum)
+            Dim minY = If(Double.IsNaN(os.Minimum), punkty.Min(Function(p) p.YValues(0)), os.Minimum)
+            Dim maxY = If(Double.IsNaN(os.Maximum), punkty.Max(Function(p) p.YValues(0)), os.Maximum)
             If Not (maxX > minX AndAlso maxY > minY) Then Return
             Dim obszar = Rectangle.Inflate(ClientRectangle, -10, -10)
-            For Each s In widoczne
-                Dim punkty = s.Points.Select(Function(p) New PointF(
+            For Each s In Series.Where(Function(seria) seria.Enabled)
+                Dim linia = s.Points.Where(AddressOf rysowane.Contains).Select(Function(p) New PointF(
                     CSng(obszar.Left + (p.XValue - minX) / (maxX - minX) * obszar.Width),
-                    CSng(obszar.Bottom - (p.YValues(0) - minY) / (maxY - minY) * obszar.Height))).
-                    Where(Function(p) Not (Single.IsNaN(p.Y) OrElse Single.IsInfinity(p.Y))).ToArray()
-                If punkty.Length < 2 Then Continue For
+                    CSng(obszar.Bottom - (p.YValues(0) - minY) / (maxY - minY) * obszar.Height))).ToArray()
+                If linia.Length < 2 Then Continue For
                 Using pioro As New Pen(If(s.Color.IsEmpty, Color.SteelBlue, s.Color), Math.Max(1, s.BorderWidth))
-                    e.Graphics.DrawLines(pioro, punkty)
+                    e.Graphics.DrawLines(pioro, linia)
                 End Using
             Next
         End Sub
@@ -136,6 +137,9 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Public ReadOnly Property Points As New DataPointCollection
     End Class
 
+    ''' <summary>
+    ''' A Y value given as Nothing is kept as NaN and the point is not drawn.
+    ''' </summary>
     Public Class DataPoint
         Public Property XValue As Double
         Public Property YValues As Double()
@@ -146,7 +150,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Friend Wykres As Chart
 
         Public Function AddXY(ByVal xValue As Object, ByVal ParamArray yValue As Object()) As Integer
-            Add(New DataPoint With {.XValue = Convert.ToDouble(xValue), .YValues = yValue.Select(Function(y) Convert.ToDouble(y)).ToArray()})
+            Add(New DataPoint With {.XValue = Convert.ToDouble(xValue), .YValues = yValue.Select(Function(y) If(y Is Nothing OrElse TypeOf y Is DBNull, Double.NaN, Convert.ToDouble(y))).ToArray()})
             Return Count - 1
         End Function
 
