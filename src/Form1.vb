@@ -81,10 +81,9 @@ Public Class Form1
             Next
             For h = 0 To Me.blad_ar.Count - 1
                 Me.prognozyOstateczne_ma.Add(Me.blad_ar.Item(h))
-                ' danePrzedRozniocowaniemf1 must hold at least blad_ar.Count values. Only that
-                ' many are copied, so the first level anchor is element blad_ar.Count - 1.
-                Me.prognozyOstateczne_doroznicowania.Add(Me.danePrzedRozniocowaniemf1.Item(h))
             Next
+            ' The levels before differencing; the last of them is the first anchor.
+            Me.prognozyOstateczne_doroznicowania.AddRange(Me.danePrzedRozniocowaniemf1)
             Me.DataGridView1.Rows.Clear()
             Me.liczbaporgnoz = Me.NumericUpDown1.Value
             For h As Integer = 1 To Me.liczbaporgnoz
@@ -128,7 +127,7 @@ Public Class Form1
                 Exit Sub
             Case 1
                 If Me.SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-
+                    Me.data_to_txt(Me.DataGridView1, Me.SaveFileDialog1.FileName)
                 End If
             Case 2
                 If Me.SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -165,9 +164,9 @@ Public Class Form1
                     Dim file As New System.IO.StreamWriter(Me.SaveFileDialog1.FileName, False)
                     For i = 0 To Me.prognozu_Ma.Count - 1
                         ' Observation minus the combined fit. The i-th MA fit lines up with the AR
-                        ' fit radregresjaMA places later and with the observation 2 *
-                        ' radregresjaMA places later.
-                        file.Write(Me.dane_podst.Item(i + Me.radregresjaMA + Me.radregresjaMA) - (Me.prognozu_AR.Item(i + Me.radregresjaMA) + Me.prognozu_Ma.Item(i)))
+                        ' fit radregresjaMA places later and with the observation q + radregresjaMA
+                        ' places later (q = radregresjaAR - 1).
+                        file.Write(Me.dane_podst.Item(i + Me.radregresjaAR - 1 + Me.radregresjaMA) - (Me.prognozu_AR.Item(i + Me.radregresjaMA) + Me.prognozu_Ma.Item(i)))
                         file.Write(Environment.NewLine)
                     Next
                     file.Close()
@@ -176,7 +175,7 @@ Public Class Form1
                 If Me.SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Dim file As New System.IO.StreamWriter(Me.SaveFileDialog1.FileName, False)
                     For i = 0 To Me.prognozu_AR.Count - 1
-                        file.Write(Me.dane_podst.Item(i + Me.radregresjaMA) - Me.prognozu_AR.Item(i))
+                        file.Write(Me.dane_podst.Item(i + Me.radregresjaAR - 1) - Me.prognozu_AR.Item(i))
                         file.Write(Environment.NewLine)
                     Next
                     file.Close()
@@ -185,6 +184,24 @@ Public Class Form1
     End Sub
 
    
+    ''' <summary>
+    ''' Writes the whole table, tab-separated: a header line, then one line per row.
+    ''' </summary>
+    Private Sub data_to_txt(ByVal dt As DataGridView, ByVal filename As String)
+        Dim file As New System.IO.StreamWriter(filename, False)
+        For Each y As DataGridViewColumn In dt.Columns
+            file.Write(y.HeaderText + vbTab)
+        Next
+        file.Write(Environment.NewLine)
+        For x As Integer = 0 To dt.Rows.Count - 1
+            For y As Integer = 0 To dt.Columns.Count - 1
+                file.Write(dt.Rows(x).Cells(y).Value & vbTab)
+            Next
+            file.Write(Environment.NewLine)
+        Next
+        file.Close()
+    End Sub
+
     ''' <summary>
     ''' Writes one table column, with one cell value per line.
     ''' </summary>

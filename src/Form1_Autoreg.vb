@@ -279,6 +279,8 @@ Public Class Form1_Autoreg
                 Form1.blad_ar.Clear()
                 dane.Clear()
                 Form1.dane_podst.Clear()
+                Form1.ruznicowany = poziomRoznicowania > 0
+                Form1.danePrzedRozniocowaniemf1 = danePrzedRozniocowaniem
                 Form1.Button2.Enabled = True
 
 

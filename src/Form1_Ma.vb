@@ -736,7 +736,7 @@ Public Class Form1_Ma
         Chart1.Series(0).ChartType = SeriesChartType.Point
 
         For i = 0 To (DataGridView1.Rows.Count - 2)
-            Chart1.Series(0).Points.AddXY(DataGridView1.Item(0, i).Value, DataGridView1.Item(2, i).Value)
+            Chart1.Series(0).Points.AddXY(DataGridView1.Item(0, i).Value, DataGridView1.Item(DataGridView1.ColumnCount - 3, i).Value)
         Next
         Chart1.Legends(0).Docking = Docking.Top
 
@@ -962,7 +962,7 @@ Public Class Form1_Ma
                             DataGridView1.Rows.Add()
                         Next
                         For i = 0 To Clip.Length - 1
-                            DataGridView1.Rows(i).Cells(1).Value = Clip(i)
+                            DataGridView1.Rows(i).Cells(0).Value = Clip(i)
 
                         Next
                         DataGridView1.AllowUserToAddRows = True
@@ -986,7 +986,7 @@ Public Class Form1_Ma
             DataGridView1.Rows.Add()
         Next
         For i = 0 To Clip.Length - 1
-            DataGridView1.Rows(i).Cells(1).Value = Clip(i)
+            DataGridView1.Rows(i).Cells(0).Value = Clip(i)
 
         Next
     End Sub

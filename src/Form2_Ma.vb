@@ -9,7 +9,8 @@ Public Class Form2_Ma
 
         Try
 
-            DataGridView1.ColumnCount = 2 + Form1_Ma.rzadregresji - 1
+            ' numer, prognoza and one column per lag: the MA fit has no intercept.
+            DataGridView1.ColumnCount = 2 + Form1_Ma.rzadregresji
             DataGridView1.Columns(0).Name = "numer"
             DataGridView1.Columns(1).Name = "prognoza"
             DataGridView1.Columns(0).Width = 100
@@ -33,8 +34,9 @@ Public Class Form2_Ma
             DataGridView1.Rows(0).Cells(0).Value = "Współczynniki"
 
 
-            For i As Integer = 1 To DataGridView1.Columns.Count - 1
-                DataGridView1.Rows(0).Cells(i).Value = "a" + (i - 1).ToString + "=" + Form1_Ma.MacierzOstateczna(i - 1).ToString
+            ' The coefficient of lag j, at index j - 1, stands over the column yt-j.
+            For i As Integer = 2 To DataGridView1.Columns.Count - 1
+                DataGridView1.Rows(0).Cells(i).Value = "a" + (i - 1).ToString + "=" + Form1_Ma.MacierzOstateczna(i - 2).ToString
                 DataGridView1.Rows(0).Cells(i).Style.BackColor = Color.YellowGreen
             Next
 
@@ -52,7 +54,7 @@ Public Class Form2_Ma
                     ' example, a1=0.5, a2=0.2 with newest values 10 and 4 gives 0.5*10 + 0.2*4 =
                     ' 5.8. The list must hold at least rzadregresji values, or the index goes
                     ' negative.
-                    prognoza += Form1_Ma.MacierzOstateczna(x) * prognozyOstateczne(prognozyOstateczne.Count - x)
+                    prognoza += Form1_Ma.MacierzOstateczna(x - 1) * prognozyOstateczne(prognozyOstateczne.Count - x)
                     DataGridView1.Rows(i).Cells(1 + x).Value = prognozyOstateczne(prognozyOstateczne.Count - (x))
 
                 Next
@@ -71,7 +73,7 @@ Public Class Form2_Ma
 
                 ' LightCoral marks lag cells that hold earlier forecasts rather than input data.
                 ' For row i, those are lags 1 to i-1.
-                If i >= Form1_Ma.rzadregresji Then
+                If i > Form1_Ma.rzadregresji Then
 
                     For x As Integer = 1 To DataGridView1.Columns.Count - 2
                         DataGridView1.Rows(i).Cells(x + 1).Style.BackColor = Color.LightCoral

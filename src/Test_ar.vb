@@ -752,7 +752,8 @@ Public Class Test_ar
         DataGridView2.Rows(0).Cells(3).Value = [me] / licz
         DataGridView2.Rows(0).Cells(4).Value = mae / licz
         DataGridView2.Rows(0).Cells(5).Value = mpe / licz
-        DataGridView2.Rows(0).Cells(6).Value = mape1 / licz
+        mape = mape1 / licz
+        DataGridView2.Rows(0).Cells(6).Value = mape
     End Sub
 
 

@@ -82,6 +82,62 @@ Public Module Okna
     End Sub
 
     ''' <summary>
+    ''' Raises a control's event through its own On… method, as the control does on user input.
+    ''' </summary>
+    Public Sub Zdarzenie(ByVal kontrolka As Control, ByVal metoda As String, ByVal argument As EventArgs)
+        kontrolka.GetType().GetMethod(metoda, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {argument.GetType()}, Nothing).Invoke(kontrolka, {argument})
+    End Sub
+
+    ''' <summary>
+    ''' Holds Ctrl down or lets it go in Mono's X11 keyboard state, which Control.ModifierKeys reads.
+    ''' </summary>
+    Public Sub Ctrl(ByVal wcisniety As Boolean)
+        Dim x11 = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUIX11")
+        Dim klawiatura = x11.GetField("Keyboard", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance)
+        Dim stan = klawiatura.GetValue(x11.GetField("Instance", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing))
+        Dim tablica = CType(stan.GetType().GetField("key_state_table", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(stan), Byte())
+        tablica(Keys.ControlKey) = If(wcisniety, CByte(&H80), CByte(0))
+    End Sub
+
+    ''' <summary>
+    ''' Reads a private field of a window, such as the series it keeps.
+    ''' </summary>
+    Public Function Pole(ByVal okno As Object, ByVal nazwa As String) As Object
+        Return okno.GetType().GetField(nazwa, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(okno)
+    End Function
+
+    ''' <summary>
+    ''' The values of a grid column, from the given row to the last row, or the one before it.
+    ''' </summary>
+    Public Function WartosciKolumny(ByVal grid As DataGridView, ByVal kolumnaNr As Integer, Optional ByVal od As Integer = 0, Optional ByVal bezOstatniego As Boolean = False) As List(Of Object)
+        Dim wiersze = grid.Rows.Cast(Of DataGridViewRow)().Where(Function(w) Not w.IsNewRow).ToList()
+        If bezOstatniego Then wiersze.RemoveAt(wiersze.Count - 1)
+        Return wiersze.Skip(od).Select(Function(w) w.Cells(kolumnaNr).Value).ToList()
+    End Function
+
+    ''' <summary>
+    ''' A new file name for a save dialog.
+    ''' </summary>
+    Public Function NowyPlik() As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() + ".csv")
+    End Function
+
+    ''' <summary>
+    ''' y(t) = srednia + 3 cos(t·π/3) follows y(t) = srednia + y(t-1) - y(t-2) exactly: for 10, 13,
+    ''' 11.5, 8.5, 7, 8.5, 11.5, 13, …
+    ''' </summary>
+    Public Function Sinusoida(ByVal n As Integer, Optional ByVal srednia As Double = 10) As String()
+        Return Enumerable.Range(0, n).Select(Function(t) (srednia + 3 * Math.Cos(t * Math.PI / 3)).ToString()).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' The sinusoid with a fixed disturbance, so that fits leave residuals.
+    ''' </summary>
+    Public Function Seria(ByVal n As Integer) As String()
+        Return Enumerable.Range(0, n).Select(Function(t) (10 + 3 * Math.Cos(t * Math.PI / 3) + Math.Sin(t * t * 1.7)).ToString()).ToArray()
+    End Function
+
+    ''' <summary>
     ''' Writes a file of the given lines in the temporary folder and gives its path.
     ''' </summary>
     Public Function Plik(ByVal ParamArray linie As String()) As String
@@ -90,3 +146,23 @@ Public Module Okna
         Return sciezka
     End Function
 End Module
+
+''' <summary>
+''' Compares numbers to the given number of decimal places.
+''' </summary>
+Public Class Porownanie
+    Implements IEqualityComparer(Of Double)
+    Private ReadOnly miejsca As Integer
+
+    Public Sub New(ByVal miejsca As Integer)
+        Me.miejsca = miejsca
+    End Sub
+
+    Public Overloads Function Equals(ByVal x As Double, ByVal y As Double) As Boolean Implements IEqualityComparer(Of Double).Equals
+        Return Math.Round(x - y, miejsca) = 0
+    End Function
+
+    Public Overloads Function GetHashCode(ByVal x As Double) As Integer Implements IEqualityComparer(Of Double).GetHashCode
+        Return 0
+    End Function
+End Class
