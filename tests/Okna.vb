@@ -14,6 +14,13 @@ Public Module Okna
         Dim blad As Exception = Nothing
         Dim watek As New Threading.Thread(
             Sub()
+                ' Mono's WindowsFormsSynchronizationContext posts through one shared control, made on
+                ' the first thread that used it: each test's thread gets one of its own, so that
+                ' BackgroundWorker's RunWorkerCompleted comes back to it as to the program's thread.
+                Dim posrednik As New Control()
+                posrednik.CreateControl()
+                GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, posrednik)
+                Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
                 Komunikaty.Clear()
                 odpowiedzi.Clear()
                 Dim zegar As New Timer With {.Interval = 50}
@@ -73,7 +80,7 @@ Public Module Okna
     ''' Pumps the thread's messages until the condition holds (a background worker has finished).
     ''' </summary>
     Public Sub Czekaj(ByVal warunek As Func(Of Boolean))
-        Dim koniec = DateTime.Now.AddSeconds(60)
+        Dim koniec = DateTime.Now.AddSeconds(30)
         While Not warunek() AndAlso DateTime.Now < koniec
             Application.DoEvents()
             Threading.Thread.Sleep(10)
