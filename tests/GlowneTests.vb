@@ -23,7 +23,9 @@ Public Class GlowneTests
                     AddHandler zegar.Tick, Sub()
                                                zegar.Stop()
                                                widoczne = String.Join(",", Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).Select(Function(f) f.Text))
-                                               My.Forms.Form1.Close()
+                                               For Each okno In Application.OpenForms.Cast(Of Form).ToList()
+                                                   okno.Close()
+                                               Next
                                            End Sub
                     zegar.Start()
                     My.Application.Run(New String() {})
