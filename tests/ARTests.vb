@@ -63,14 +63,7 @@ Public Class ARTests
         Uruchom(Sub()
                     Wpisz(Plik("1", "2"), ";")
                     Dim okno = OtworzAR()
-                    Clipboard.SetText("4;5;6")
-                    Ctrl(True)
-                    Zdarzenie(okno.DataGridView1, "OnKeyUp", New KeyEventArgs(Keys.V Or Keys.Control))
-                    Ctrl(False)
-                    Assert.Equal({"4", "5", "6"}, WartosciKolumny(okno.DataGridView1, 0))
-                    Dim tekst = String.Join(Environment.NewLine, {"7", "8", ""})
-                    Zdarzenie(okno.DataGridView1, "OnDragDrop", New DragEventArgs(New DataObject("Text", tekst), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
-                    Assert.Equal({"7", "8"}, WartosciKolumny(okno.DataGridView1, 0))
+                    WklejIUpusc(okno.DataGridView1)
                 End Sub)
     End Sub
 

@@ -85,7 +85,7 @@ Public Class GlowneTests
                     Dim tabela = glowne.DataGridView1
                     Dim wiersze = tabela.Rows.Cast(Of DataGridViewRow)().Select(Function(w) String.Concat(w.Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value & vbTab)))
                     Assert.Equal({"AR(q)" & vbTab & "MA(p)" & vbTab & "AR(q) + MA(p)" & vbTab}.Concat(wiersze), IO.File.ReadAllLines(pliki(0)))
-                    For k = 0 To 2
+                    For Each k In {0, 1, 2}
                         Assert.Equal(WartosciKolumny(tabela, k).Select(Function(x) x.ToString()), IO.File.ReadAllLines(pliki(k + 1)))
                     Next
                     Dim wspolczynniki = {"Współczynniki AR(2)"}.Concat(glowne.macierzAR.Select(Function(x) x.ToString())).Concat({"Współczynniki MA(2)"}).Concat(glowne.macierzMA.Select(Function(x) x.ToString()))

@@ -45,14 +45,7 @@ Public Class MATests
         Uruchom(Sub()
                     Dim okno = OtworzMA()
                     Wpisz(";")
-                    Clipboard.SetText("1;2;3")
-                    Ctrl(True)
-                    Zdarzenie(okno.DataGridView1, "OnKeyUp", New KeyEventArgs(Keys.V Or Keys.Control))
-                    Ctrl(False)
-                    Assert.Equal({"1", "2", "3"}, WartosciKolumny(okno.DataGridView1, 0))
-                    Dim tekst = String.Join(Environment.NewLine, {"4", "5", ""})
-                    Zdarzenie(okno.DataGridView1, "OnDragDrop", New DragEventArgs(New DataObject("Text", tekst), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
-                    Assert.Equal({"4", "5"}, WartosciKolumny(okno.DataGridView1, 0))
+                    WklejIUpusc(okno.DataGridView1)
                 End Sub)
     End Sub
 

@@ -107,6 +107,21 @@ Public Module Okna
     End Sub
 
     ''' <summary>
+    ''' Pastes 1;2;3 with Ctrl+V (the separator is the next answer) and drops the lines 4 and 5 on
+    ''' the grid, checking its first column after each.
+    ''' </summary>
+    Public Sub WklejIUpusc(ByVal grid As DataGridView)
+        Clipboard.SetText("1;2;3")
+        Ctrl(True)
+        Zdarzenie(grid, "OnKeyUp", New KeyEventArgs(Keys.V Or Keys.Control))
+        Ctrl(False)
+        Assert.Equal({"1", "2", "3"}, WartosciKolumny(grid, 0))
+        Dim tekst = String.Join(Environment.NewLine, {"4", "5", ""})
+        Zdarzenie(grid, "OnDragDrop", New DragEventArgs(New DataObject("Text", tekst), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Assert.Equal({"4", "5"}, WartosciKolumny(grid, 0))
+    End Sub
+
+    ''' <summary>
     ''' Reads a private field of a window, such as the series it keeps.
     ''' </summary>
     Public Function Pole(ByVal okno As Object, ByVal nazwa As String) As Object
