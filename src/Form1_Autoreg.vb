@@ -1503,6 +1503,12 @@ Public Class Form1_Autoreg
 
     End Sub
 
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        ' Ctrl+V on a cell would start editing it; the key is kept for DataGridView1_KeyUp.
+        If keyData = (Keys.Control Or Keys.V) AndAlso DataGridView1.Focused Then Return True
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
     Private Sub DataGridView1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyUp
 
         If Control.ModifierKeys = (Keys.Control) Then
@@ -1534,6 +1540,10 @@ Public Class Form1_Autoreg
                             DataGridView1.Rows(i).Cells(0).Value = data(i)
                         Next
                         DataGridView1.AllowUserToAddRows = True
+                        dane.Clear()
+                        For i As Integer = 0 To DataGridView1.Rows.Count - 2
+                            dane.Add(DataGridView1.Rows(i).Cells(0).Value)
+                        Next
                     End If
                 Case Keys.PageUp
                     MsgBox("tak")
@@ -1560,6 +1570,12 @@ Public Class Form1_Autoreg
 
         For i As Integer = 0 To dane.Length - 1
             DataGridView1.Rows(i).Cells(0).Value = dane(i)
+        Next
+
+        ' The field dane, hidden here by the pieces, follows the rows as a loaded file does.
+        Me.dane.Clear()
+        For i As Integer = 0 To DataGridView1.Rows.Count - 2
+            Me.dane.Add(DataGridView1.Rows(i).Cells(0).Value)
         Next
 
 

@@ -941,6 +941,12 @@ Public Class Form1_Ma
         End If
     End Sub
 
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        ' Ctrl+V on a cell would start editing it; the key is kept for DataGridView1_KeyUp.
+        If keyData = (Keys.Control Or Keys.V) AndAlso DataGridView1.Focused Then Return True
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
     Private Sub DataGridView1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyUp
         If Control.ModifierKeys = Keys.Control Then
             Select Case e.KeyCode
@@ -966,6 +972,10 @@ Public Class Form1_Ma
 
                         Next
                         DataGridView1.AllowUserToAddRows = True
+                        dane.Clear()
+                        For i = 0 To DataGridView1.Rows.Count - 2
+                            dane.Add(DataGridView1.Rows(i).Cells(0).Value)
+                        Next
                     End If
                 Case Keys.PageUp
                     MsgBox("tak")
@@ -988,6 +998,10 @@ Public Class Form1_Ma
         For i = 0 To Clip.Length - 1
             DataGridView1.Rows(i).Cells(0).Value = Clip(i)
 
+        Next
+        dane.Clear()
+        For i = 0 To DataGridView1.Rows.Count - 2
+            dane.Add(DataGridView1.Rows(i).Cells(0).Value)
         Next
     End Sub
 

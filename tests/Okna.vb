@@ -108,17 +108,28 @@ Public Module Okna
 
     ''' <summary>
     ''' Pastes 1;2;3 with Ctrl+V (the separator is the next answer) and drops the lines 4 and 5 on
-    ''' the grid, checking its first column after each.
+    ''' the grid, checking its first column and the window's series after each, then "Różnicuj
+    ''' dane" (Button12 in both windows) on the dropped series.
     ''' </summary>
     Public Sub WklejIUpusc(ByVal grid As DataGridView)
+        Dim okno = grid.FindForm()
         Clipboard.SetText("1;2;3")
+        grid.Focus()
         Ctrl(True)
+        ' The key-down takes the message loop's way: the window's key preprocessing, then the grid.
+        Dim wcisniecie = Message.Create(grid.Handle, &H100, New IntPtr(Keys.V), IntPtr.Zero)
+        If Not grid.PreProcessMessage(wcisniecie) Then grid.GetType().GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {wcisniecie})
+        Assert.False(grid.IsCurrentCellInEditMode)
         Zdarzenie(grid, "OnKeyUp", New KeyEventArgs(Keys.V Or Keys.Control))
         Ctrl(False)
         Assert.Equal({"1", "2", "3"}, WartosciKolumny(grid, 0))
+        Assert.Equal({1.0, 2.0, 3.0}, CType(Pole(okno, "dane"), List(Of Double)))
         Dim tekst = String.Join(Environment.NewLine, {"4", "5", ""})
         Zdarzenie(grid, "OnDragDrop", New DragEventArgs(New DataObject("Text", tekst), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
         Assert.Equal({"4", "5"}, WartosciKolumny(grid, 0))
+        Assert.Equal({4.0, 5.0}, CType(Pole(okno, "dane"), List(Of Double)))
+        Kliknij(okno, "Button12")
+        Assert.Equal({4.0, 1.0}, WartosciKolumny(grid, 0).Cast(Of Double))
     End Sub
 
     ''' <summary>
