@@ -625,10 +625,10 @@ Public Class Test_ar
                 End If
             Next
         End If
-        Dim sume As Double = 0.0
 
         For i = 0 To dane_pozabierane.Count - 1
             Dim me1 As Double = 0.0
+            Dim sume As Double = 0.0
             Dim p As Double
 
             For j = 0 To dane_pozabierane(i).Count - 1
@@ -643,7 +643,7 @@ Public Class Test_ar
                     End If
                     'Poszukiwanie najmniejszego absolutnego bledu lokalnego
                     If Math.Abs(dane_pozabierane(i)(j) - prognozy1(i)(j)) < Math.Abs(p) Then
-                        mse = dane_pozabierane(i)(j) - prognozy1(i)(j)
+                        p = dane_pozabierane(i)(j) - prognozy1(i)(j)
                     End If
                 End If
             Next
@@ -653,8 +653,8 @@ Public Class Test_ar
             ' Sessions are numbered from 1, in time order.
             DataGridView3.Rows(i).Cells(0).Value = i + 1
             DataGridView3.Rows(i).Cells(1).Value = me1
-            DataGridView3.Rows(i).Cells(2).Value = p
-            DataGridView3.Rows(i).Cells(3).Value = mse
+            DataGridView3.Rows(i).Cells(2).Value = mse
+            DataGridView3.Rows(i).Cells(3).Value = p
             DataGridView3.Rows(i).Cells(4).Value = sume
         Next
 
@@ -1007,9 +1007,9 @@ Public Class Test_ar
                                 prognozyOstateczne.Add(prognozy1)
                                 prognozy.Add(prognozy1)
 
-                                ' The maximum is reset at each session's first step. The value
-                                ' written is the largest absolute error of the last session.
-                                If ii = 0 Then
+                                ' The maximum is reset at the first session's first step, so the
+                                ' value written is the largest absolute error over all sessions.
+                                If k = 0 AndAlso ii = 0 Then
                                     MSE = Math.Abs(dane_pozabierane(k)(ii) - prognozy1)
                                 Else
                                     If Math.Abs(dane_pozabierane(k)(ii) - prognozy1) > MSE Then

@@ -28,6 +28,19 @@ Public Class TestOknaTests
         Czekaj(Function() Komunikaty.Any(Function(k) k.StartsWith("Test zakończony")))
     End Sub
 
+    ''' <summary>
+    ''' Runs the deep test (sessions, forecasts, orders from od to doRzedu) and waits for its end.
+    ''' </summary>
+    Private Shared Sub TestujGleboko(ByVal okno As Test_ar, ByVal sesje As Integer, ByVal prognozy As Integer, ByVal od As Integer, ByVal doRzedu As Integer)
+        okno.NumericUpDown2.Value = sesje
+        okno.NumericUpDown1.Value = prognozy
+        okno.NumericUpDown4.Value = od
+        okno.NumericUpDown5.Value = doRzedu
+        Komunikaty.Clear()
+        Kliknij(okno, "Button4")
+        Czekaj(Function() Komunikaty.Any(Function(k) k.StartsWith("Test zakończony")))
+    End Sub
+
     <Fact>
     Public Sub Test_szczegolowy_odkłada_bloki_skokami_albo_krokami()
         Uruchom(Sub()
@@ -45,26 +58,35 @@ Public Class TestOknaTests
                     Assert.Equal({d(17), d(18), d(18), d(19), d(19), Nothing}, WartosciKolumny(okno.DataGridView1, 1).Take(6))
                     Assert.Equal(0, Math.Round(CDbl(okno.DataGridView2.Rows(0).Cells(4).Value), 9))
                 End Sub)
+        ' Each session's row: its mean error, the errors largest and smallest in absolute value and
+        ' its own MAE, checked against an independent AR(1) fit of each session's data.
+        Uruchom(Sub()
+                    Dim okno = OtworzTest(Plik(Seria(24)))
+                    Testuj(okno, 3, 2, 1)
+                    Dim sesje = okno.DataGridView3.Rows.Cast(Of DataGridViewRow)().Select(Function(w) Enumerable.Range(1, 4).Select(Function(k) CDbl(w.Cells(k).Value)))
+                    Assert.Equal({0.8332066095, 1.3049152145, 0.3614980046, 0.8332066095}, sesje(0), New Porownanie(9))
+                    Assert.Equal({-1.4700952241, -2.1849973692, -0.755193079, 1.4700952241}, sesje(1), New Porownanie(9))
+                    Assert.Equal({0.9877488159, 2.7679642658, -0.7924666339, 1.7802154499}, sesje(2), New Porownanie(9))
+                End Sub)
     End Sub
 
     <Fact>
     Public Sub Gleboki_test_liczy_bledy_co_MOD_ty_rzad()
         Uruchom(Sub()
                     Dim okno = OtworzTest(Plik(Sinusoida(20)))
-                    okno.NumericUpDown2.Value = 2
-                    okno.NumericUpDown1.Value = 2
-                    okno.NumericUpDown4.Value = 1
-                    okno.NumericUpDown5.Value = 3
-                    Kliknij(okno, "Button4")
-                    Czekaj(Function() Komunikaty.Any(Function(k) k.StartsWith("Test zakończony")))
+                    TestujGleboko(okno, 2, 2, 1, 3)
                     Assert.Equal({1, 2, 3}, WartosciKolumny(okno.DataGridView5, 0).Cast(Of Integer))
                     Assert.NotEqual(0, Math.Round(CDbl(okno.DataGridView5.Rows(0).Cells(1).Value), 9))
                     Assert.Equal(0, Math.Round(CDbl(okno.DataGridView5.Rows(1).Cells(1).Value), 9))
-                    Komunikaty.Clear()
                     okno.NumericUpDown6.Value = 2
-                    Kliknij(okno, "Button4")
-                    Czekaj(Function() Komunikaty.Any(Function(k) k.StartsWith("Test zakończony")))
+                    TestujGleboko(okno, 2, 2, 1, 3)
                     Assert.Equal({2}, WartosciKolumny(okno.DataGridView5, 0).Cast(Of Integer))
+                End Sub)
+        ' "Max e" is the largest absolute error over all three sessions, not the last one's.
+        Uruchom(Sub()
+                    Dim okno = OtworzTest(Plik(Seria(24)))
+                    TestujGleboko(okno, 3, 2, 3, 4)
+                    Assert.Equal({1.6243873854, 1.8365015719}, WartosciKolumny(okno.DataGridView5, 3).Cast(Of Double), New Porownanie(9))
                 End Sub)
     End Sub
 
