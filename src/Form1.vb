@@ -144,7 +144,7 @@ Public Class Form1
             Case 5
                 If Me.SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Dim file As New System.IO.StreamWriter(Me.SaveFileDialog1.FileName, False)
-                    file.Write("Współczynniki AR(" + Me.radregresjaAR.ToString + ")")
+                    file.Write("Współczynniki AR(" + (Me.radregresjaAR - 1).ToString + ")")
                     file.Write(Environment.NewLine)
                     For i = 0 To Me.macierzAR.Count - 1
                         ' Numbers are written in the current culture's format.

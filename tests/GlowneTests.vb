@@ -88,7 +88,7 @@ Public Class GlowneTests
                     For Each k In {0, 1, 2}
                         Assert.Equal(WartosciKolumny(tabela, k).Select(Function(x) x.ToString()), IO.File.ReadAllLines(pliki(k + 1)))
                     Next
-                    Dim wspolczynniki = {"Współczynniki AR(2)"}.Concat(glowne.macierzAR.Select(Function(x) x.ToString())).Concat({"Współczynniki MA(2)"}).Concat(glowne.macierzMA.Select(Function(x) x.ToString()))
+                    Dim wspolczynniki = {"Współczynniki AR(1)"}.Concat(glowne.macierzAR.Select(Function(x) x.ToString())).Concat({"Współczynniki MA(2)"}).Concat(glowne.macierzMA.Select(Function(x) x.ToString()))
                     Assert.Equal(wspolczynniki, IO.File.ReadAllLines(pliki(4)))
                     Dim ma = My.Forms.Form1_Ma.DataGridView1
                     Assert.Equal(WartosciKolumny(ma, ma.ColumnCount - 3, 2, True).Cast(Of Double), IO.File.ReadAllLines(pliki(5)).Select(Function(x) CDbl(x)), New Porownanie(9))
