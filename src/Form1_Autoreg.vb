@@ -55,6 +55,13 @@ Public Class Form1_Autoreg
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
+        ' New data: the series before transforming is captured afresh and the transforms count
+        ' from zero, as poziomRoznicowania does below.
+        danePrzedRozniocowaniem.Clear()
+        danePoczatkowe = False
+        Przyrostylogarytmow = 0
+        Przyrostywzgledny = 0
+
         If CheckBox3.Checked = True Then 'czy dane są z giełdy 
             poziomRoznicowania = 0
             DataGridView1.ColumnCount = 1
@@ -983,8 +990,8 @@ Public Class Form1_Autoreg
             '------------skalowanie wykresu------w osy Y-------
             Dim minY As Double = 0
             Dim maxY As Double = 0
-            minY = dane(wartosc)
-            maxY = dane(wartosc)
+            minY = prognozyOstateczne(wartosc)
+            maxY = prognozyOstateczne(wartosc)
 
             For i As Integer = wartosc To prognozyOstateczne.Count - 1 - wartosc2
                 If prognozyOstateczne.Item(i) < minY Then
@@ -1422,6 +1429,10 @@ Public Class Form1_Autoreg
             daneZMT4 = False
             DataGridView1.RowHeadersWidth = 41 'defaoultowa wartość
             poziomRoznicowania = 0
+            danePrzedRozniocowaniem.Clear()
+            danePoczatkowe = False
+            Przyrostylogarytmow = 0
+            Przyrostywzgledny = 0
 
         Else
 
@@ -1824,8 +1835,8 @@ Public Class Form1_Autoreg
         ' last row.
         DataGridView1.AllowUserToAddRows = False
 
-        ' The untransformed series is captured only once. Every later transform from this button,
-        ' Button15 or Button16 is rebuilt from this snapshot, not from the current grid.
+        ' The untransformed series is captured once for each new series. Every later transform
+        ' from this button, Button15 or Button16 is rebuilt from this snapshot, not from the grid.
         If danePoczatkowe = False Then
 
             For i As Integer = 0 To DataGridView1.Rows.Count - 1

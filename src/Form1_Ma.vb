@@ -461,7 +461,7 @@ Public Class Form1_Ma
                 DataGridView1.Columns(DataGridView1.ColumnCount - 2).Name = "e^2*"
                 DataGridView1.Columns(DataGridView1.ColumnCount - 1).Name = "(ei-ei-1)^2"
                 Dim suma_abc_kwadrat As Double = 0
-                For i = (rzadregresji - 1) To DataGridView1.Rows.Count - 2
+                For i = rzadregresji To DataGridView1.Rows.Count - 2
                     DataGridView1.Rows(i).Cells(DataGridView1.ColumnCount - 2).Value = DataGridView1.Rows(i).Cells(DataGridView1.ColumnCount - 3).Value ^ 2
                     suma_abc_kwadrat = suma_abc_kwadrat + (DataGridView1.Rows(i).Cells(DataGridView1.ColumnCount - 3).Value ^ 2)
                     DataGridView1.Rows(i).Cells(DataGridView1.ColumnCount - 2).Style.BackColor = Color.LightBlue
@@ -470,7 +470,7 @@ Public Class Form1_Ma
                 DataGridView1.Rows(licz).Cells(DataGridView1.ColumnCount - 2).Value = suma_abc_kwadrat
                 DataGridView1.Rows(licz).Cells(DataGridView1.ColumnCount - 2).Style.BackColor = Color.Coral
                 Dim l_wzor_d As Double = 0.0
-                For i = rzadregresji To DataGridView1.Rows.Count - 2
+                For i = rzadregresji + 1 To DataGridView1.Rows.Count - 2
                     DataGridView1.Rows(i).Cells(DataGridView1.ColumnCount - 1).Value = ((DataGridView1.Rows(i).Cells(0).Value - DataGridView1.Rows(i).Cells(DataGridView1.ColumnCount - 4).Value) - (DataGridView1.Rows(i - 1).Cells(0).Value - DataGridView1.Rows(i - 1).Cells(DataGridView1.ColumnCount - 4).Value)) ^ 2
                     DataGridView1.Rows(i).Cells(DataGridView1.ColumnCount - 1).Style.BackColor = Color.LightBlue
                     l_wzor_d = l_wzor_d + (((DataGridView1.Rows(i).Cells(0).Value - DataGridView1.Rows(i).Cells(DataGridView1.ColumnCount - 4).Value) - (DataGridView1.Rows(i - 1).Cells(0).Value - DataGridView1.Rows(i - 1).Cells(DataGridView1.ColumnCount - 4).Value)) ^ 2)
@@ -486,7 +486,7 @@ Public Class Form1_Ma
                 ListView1.Columns(0).Width = 200
                 ListView1.Columns(1).Width = 250
                 'Bledy
-                licz = licz - rzadregresji + 1
+                licz = licz - rzadregresji
                 e_arg = error_ti_yit / licz
                 Dim bledy_e_i As New ListViewItem("średnia wartość ε")
                 bledy_e_i.SubItems.Add(e_arg)
@@ -506,12 +506,12 @@ Public Class Form1_Ma
                 ' the same mean.
                 Dim srednia_wszystkich_y As Double = (suma / (licz))
                 Dim licznik As Double = 0
-                For i = rzadregresji - 1 To DataGridView1.Rows.Count - 2
+                For i = rzadregresji To DataGridView1.Rows.Count - 2
                     licznik = licznik + (DataGridView1.Rows(i).Cells(DataGridView1.ColumnCount - 4).Value - srednia_wszystkich_y) ^ 2
                 Next
                 Dim mianownik As Double = 0
 
-                For i = rzadregresji - 1 To DataGridView1.Rows.Count - 2
+                For i = rzadregresji To DataGridView1.Rows.Count - 2
                     mianownik = mianownik + ((DataGridView1.Rows(i).Cells(0).Value - srednia_wszystkich_y) ^ 2)
                 Next
 
@@ -645,14 +645,14 @@ Public Class Form1_Ma
     ''' <summary>
     ''' Draws rows wartosc..(last − wartosc2): wartosc cuts from the start, wartosc2 from the end.
     ''' The Y bounds come from prognozyOstateczne (observed values plus forecasts) over the same
-    ''' range, starting from dane(wartosc).
+    ''' range, starting from prognozyOstateczne(wartosc).
     ''' </summary>
     Private Sub tworz_wykres(ByVal wartosc As Integer, ByVal wartosc2 As Integer)
         Dim min As Double = 0
         Dim max As Double = 0
 
-        min = dane(wartosc)
-        max = dane(wartosc)
+        min = prognozyOstateczne(wartosc)
+        max = prognozyOstateczne(wartosc)
 
         For i = wartosc To prognozyOstateczne.Count - 1 - wartosc2
             If prognozyOstateczne(i) < min Then
@@ -862,7 +862,7 @@ Public Class Form1_Ma
         Dim sw As New StreamWriter(filename, False)
         If dt.Columns.Count < 0 OrElse dt.Rows.Count < 0 Then Return
         ' Ending at Rows.Count − 2 leaves out the totals row in the last position.
-        For i As Integer = rzadregresji - 1 To dt.Rows.Count - 2
+        For i As Integer = rzadregresji To dt.Rows.Count - 2
             sw.Write(dt.Rows(i).Cells(colum).Value)
             sw.Write(Environment.NewLine)
         Next
@@ -1213,6 +1213,7 @@ Public Class Form1_Ma
         ' Original values are stored only at level 0, so every level is rebuilt from the original
         ' series.
         If poziomRoznicowania = 0 Then
+            danePrzedRozniocowaniem.Clear()
 
             For i = 0 To DataGridView1.Rows.Count - 1
                 danePrzedRozniocowaniem.Add(DataGridView1.Rows(i).Cells(0).Value)

@@ -170,6 +170,17 @@ Public Class ARTests
                     okno.CheckBox4.Checked = True
                     Kliknij(okno, "Button11")
                     Assert.Equal(CDbl(okno.TrackBar1.Maximum - 1 - 5), dane.First().XValue)
+                    ' With three forecasts the start cut reaches past the data: only they are left.
+                    okno.CheckBox4.Checked = False
+                    okno.NumericUpDown1.Value = 3
+                    Kliknij(okno, "Button11")
+                    For klik = 1 To 15
+                        Kliknij(okno, "Button8")
+                    Next
+                    Assert.Empty(dane)
+                    Assert.Equal({12.0, 13.0, 14.0}, dopasowanie.Select(Function(p) p.XValue))
+                    Dim os = okno.Wykres2.ChartAreas(0).AxisY
+                    Assert.Equal({dopasowanie.Min(Function(p) p.YValues(0)), dopasowanie.Max(Function(p) p.YValues(0))}, {os.Minimum, os.Maximum})
                 End Sub)
     End Sub
 
@@ -183,6 +194,12 @@ Public Class ARTests
                     Kliknij(okno, "Button12")
                     Assert.Equal({1.0, 4.0, 2.0, 2.0, 2.0}, WartosciKolumny(okno.DataGridView1, 0).Cast(Of Double))
                     Assert.Equal("2", okno.Label4.Text)
+                    ' Each new file after a reset is transformed from its own values, from level 1.
+                    For wczytanie = 1 To 2
+                        Wpisz(Plik("100", "110", "121"))
+                        Kliknij(okno, "Button5", "Button2", "Button15")
+                        Assert.Equal({100.0, Math.Log(1.1), Math.Log(1.1)}, WartosciKolumny(okno.DataGridView1, 0).Cast(Of Double), New Porownanie(9))
+                    Next
                 End Sub)
         For Each przycisk In {"Button15", "Button16"}
             Uruchom(Sub()

@@ -41,6 +41,19 @@ Public Class MATests
     End Sub
 
     <Fact>
+    Public Sub Oblicz_podaje_statystyki_MA_z_wierszy_dopasowanych()
+        Uruchom(Sub()
+                    Dim okno = OtworzMA(Plik("3", "5", "9", "10", "8", "9", "11", "10"))
+                    Wpisz("1")
+                    Kliknij(okno, "Button1", "Button4")
+                    Assert.Equal({511 / 481}, okno.MacierzOstateczna, New Porownanie(12))
+                    ' MA(1) fits rows 1 to 7: seven equations, the first residual difference at row 2.
+                    Dim s = okno.ListView1.Items.Cast(Of ListViewItem)().Select(Function(w) CDbl(w.SubItems(1).Text.Replace(" %", ""))).ToList()
+                    Assert.Equal({1717 / 3367, 7, 1.5057549822377458, 2.4920867983367985, 2.413665185103275, 27.251058541488586}, s, New Porownanie(9))
+                End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Wklejenie_i_upuszczenie_wypelniaja_pierwsza_kolumne()
         Uruchom(Sub()
                     Dim okno = OtworzMA()
@@ -66,6 +79,11 @@ Public Class MATests
                     Kliknij(okno, "Button5")
                     Assert.Equal(8, WartosciKolumny(okno.DataGridView1, 0).Count)
                     Assert.Empty(okno.ListView1.Items)
+                    ' A new file after a reset is differenced from its own values.
+                    okno.CheckBox1.Checked = False
+                    Wpisz(Plik("100", "110", "121"))
+                    Kliknij(okno, "Button5", "Button2", "Button12")
+                    Assert.Equal({100.0, 10.0, 11.0}, WartosciKolumny(okno.DataGridView1, 0).Cast(Of Double))
                 End Sub)
     End Sub
 
@@ -84,6 +102,14 @@ Public Class MATests
                     Kliknij(My.Forms.Form3_Autoreg, "Button1")
                     Assert.Equal(okno.MacierzOstateczna.Select(Function(x) x.ToString()), IO.File.ReadAllLines(sciezka))
                     Assert.Equal(2, IO.File.ReadAllLines(sciezka).Length)
+                    ' "Tylko e" starts at the first fitted row, p = 2.
+                    sciezka = NowyPlik()
+                    Wpisz(sciezka)
+                    Kliknij(okno, "Button3")
+                    My.Forms.Form3_Autoreg.RadioButton3.Checked = True
+                    Kliknij(My.Forms.Form3_Autoreg, "Button1")
+                    Dim g = okno.DataGridView1
+                    Assert.Equal(WartosciKolumny(g, g.ColumnCount - 3, 2, True).Select(Function(x) x.ToString()), IO.File.ReadAllLines(sciezka))
                 End Sub)
     End Sub
 End Class
