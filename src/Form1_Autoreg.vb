@@ -1533,12 +1533,13 @@ Public Class Form1_Autoreg
                         Dim separator As String = InputBox("Wprowadź znak separatora. (pozostawienie pustego pola oznacza użycie tabulatora)")
                         Dim data As String()
 
-                        ' An empty separator splits on line breaks. Each piece goes into column 0
-                        ' as text and is converted to Double only when Button4_Click reads it.
+                        ' An empty separator splits on line breaks. Empty pieces, such as the one
+                        ' after a final line break, are left out, as blank lines of a file are. Each
+                        ' piece goes into column 0 as text and into dane as a number.
                         If separator = "" Then
-                            data = tekst.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
+                            data = tekst.Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
                         Else
-                            data = tekst.Split(New String() {separator}, StringSplitOptions.None)
+                            data = tekst.Split(New String() {separator}, StringSplitOptions.RemoveEmptyEntries)
                         End If
 
                         DataGridView1.Rows.Clear()

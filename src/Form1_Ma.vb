@@ -957,11 +957,12 @@ Public Class Form1_Ma
                     If Clipboard.ContainsText Then
                         COPY = Clipboard.GetText
                         Separator = InputBox("Wprowadź znak separatora. (pozostawienie pustego pola oznacza użycie tabulatora)")
-                        ' An empty separator splits on line breaks, giving one value per row.
+                        ' An empty separator splits on line breaks, giving one value per row; empty
+                        ' pieces, such as the one after a final line break, are left out.
                         If Separator = "" Then
-                            Clip = COPY.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
+                            Clip = COPY.Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
                         Else
-                            Clip = COPY.Split(New String() {Separator}, StringSplitOptions.None)
+                            Clip = COPY.Split(New String() {Separator}, StringSplitOptions.RemoveEmptyEntries)
                         End If
                         DataGridView1.Rows.Clear()
                         For i = 0 To Clip.Length - 1

@@ -107,13 +107,13 @@ Public Module Okna
     End Sub
 
     ''' <summary>
-    ''' Pastes 1;2;3 with Ctrl+V (the separator is the next answer) and drops the lines 4 and 5 on
+    ''' Pastes 1;2;3; with Ctrl+V (the separator is the next answer) and drops the lines 4 and 5 on
     ''' the grid, checking its first column and the window's series after each, then "Różnicuj
     ''' dane" (Button12 in both windows) on the dropped series.
     ''' </summary>
     Public Sub WklejIUpusc(ByVal grid As DataGridView)
         Dim okno = grid.FindForm()
-        Clipboard.SetText("1;2;3")
+        Clipboard.SetText("1;2;3;")
         grid.Focus()
         Ctrl(True)
         ' The key-down takes the message loop's way: the window's key preprocessing, then the grid.
