@@ -221,8 +221,8 @@ Public Class Test_ar
 
             Dim tmp_flag As Integer
 
-            ' If factorisation or any column solve fails, this session adds no forecasts, no grid
-            ' rows and no entry to prognozy1.
+            ' If factorisation or any column solve fails, this session adds no forecasts and no
+            ' grid rows; its entry in prognozy1 holds NaN, so the sessions stay paired.
             If ludist(rzad_regresji, tablica2) = 1 Then
                 For j = 0 To rzad_regresji
                     For i = 0 To rzad_regresji
@@ -337,6 +337,8 @@ Public Class Test_ar
                 ' dodajAnalizy pairs with dane_pozabierane by index.
                 prognozy1.Add(prognozy)
 
+            Else
+                prognozy1.Add(Enumerable.Repeat(Double.NaN, iloscprognoz).ToList())
             End If
 
             ' Progress runs 0..ilosc_sesji-1 over sessions, then the final fit sets it to Maximum.
@@ -520,6 +522,13 @@ Public Class Test_ar
     End Sub
 
     Private Sub BackgroundWorker2_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
+        ' A worker that failed leaves partial results: its error is shown instead of them.
+        If e.Error IsNot Nothing Then
+            MsgBox("Error: " & e.Error.Message)
+            ProgressBar1.Value = 0
+            blokadaOFF()
+            Exit Sub
+        End If
         dodajAnalizy()
 
 
@@ -733,18 +742,22 @@ Public Class Test_ar
 
         Dim dane_sre As Double = 0
 
-        ' Averaging the first licz rows matches the rows with actual values only when those rows
-        ' all come before the rows without one. With licz = 0 these Double divisions give NaN.
-        For k = 0 To licz - 1
-            dane_sre = dane_sre + DataGridView1.Rows(k).Cells(1).Value
+        ' Only the licz rows with an actual value are averaged, wherever they stand. With licz = 0
+        ' these Double divisions give NaN.
+        For k = 0 To DataGridView1.Rows.Count - 1
+            If DataGridView1.Rows(k).Cells(1).Value IsNot Nothing Then
+                dane_sre = dane_sre + DataGridView1.Rows(k).Cells(1).Value
+            End If
         Next
         dane_sre = dane_sre / (licz)
         DataGridView2.Rows(0).Cells(1).Value = dane_sre
 
 
         Dim prognozy_sre As Double = 0
-        For k = 0 To licz - 1
-            prognozy_sre = prognozy_sre + DataGridView1.Rows(k).Cells(2).Value
+        For k = 0 To DataGridView1.Rows.Count - 1
+            If DataGridView1.Rows(k).Cells(1).Value IsNot Nothing Then
+                prognozy_sre = prognozy_sre + DataGridView1.Rows(k).Cells(2).Value
+            End If
         Next
         prognozy_sre = prognozy_sre / (licz)
         DataGridView2.Rows(0).Cells(2).Value = prognozy_sre

@@ -57,6 +57,23 @@ Public Class TestOknaTests
                     Dim d = okno.dane
                     Assert.Equal({d(17), d(18), d(18), d(19), d(19), Nothing}, WartosciKolumny(okno.DataGridView1, 1).Take(6))
                     Assert.Equal(0, Math.Round(CDbl(okno.DataGridView2.Rows(0).Cells(4).Value), 9))
+                    ' With three forecasts a session's rows without an actual value come between
+                    ' rows with one: the means of the actual values and their forecasts skip them.
+                    Testuj(okno, 3, 3, 2, kroki:=True)
+                    Dim zDanymi = okno.DataGridView1.Rows.Cast(Of DataGridViewRow)().Where(Function(w) w.Cells(1).Value IsNot Nothing).ToList()
+                    Assert.Equal(6, zDanymi.Count)
+                    Assert.Equal(zDanymi.Average(Function(w) CDbl(w.Cells(1).Value)), CDbl(okno.DataGridView2.Rows(0).Cells(1).Value), 9)
+                    Assert.Equal(zDanymi.Average(Function(w) CDbl(w.Cells(2).Value)), CDbl(okno.DataGridView2.Rows(0).Cells(2).Value), 9)
+                End Sub)
+        ' A session whose series is constant can't be fitted: its row shows NaN and the other
+        ' sessions keep their own errors.
+        Uruchom(Sub()
+                    Dim okno = OtworzTest(Plik(Enumerable.Repeat("5", 10).Concat({"6", "4", "7", "5", "8", "6"}).ToArray()))
+                    Testuj(okno, 3, 2, 1)
+                    Dim sesje = okno.DataGridView3.Rows.Cast(Of DataGridViewRow)().Select(Function(w) CDbl(w.Cells(1).Value)).ToList()
+                    Dim bledy = WartosciKolumny(okno.DataGridView1, 3).Take(4).Cast(Of Double).ToList()
+                    Assert.True(Double.IsNaN(sesje(0)))
+                    Assert.Equal({(bledy(0) + bledy(1)) / 2, (bledy(2) + bledy(3)) / 2}, sesje.Skip(1), New Porownanie(9))
                 End Sub)
         ' Each session's row: its mean error, the errors largest and smallest in absolute value and
         ' its own MAE, checked against an independent AR(1) fit of each session's data.
