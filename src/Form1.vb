@@ -34,6 +34,7 @@ Public Class Form1
     End Sub
    
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged
+        Me.Prog_arima.Clear()
         If ruznicowany = False Then
             Me.prognozyOstateczne_ar.Clear()
             Me.prognozyOstateczne_ma.Clear()

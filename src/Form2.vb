@@ -1,6 +1,6 @@
 Public Class Form2
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Form1_Ma.wyborZapisu(0)  ' brak zapisu
+        Form1.wyborZapisu(0)  ' brak zapisu
         Me.Close()
     End Sub
 

@@ -93,8 +93,10 @@ Public Class GlowneTests
                     Dim ma = My.Forms.Form1_Ma.DataGridView1
                     Assert.Equal(WartosciKolumny(ma, ma.ColumnCount - 3, 2, True).Cast(Of Double), IO.File.ReadAllLines(pliki(5)).Select(Function(x) CDbl(x)), New Porownanie(9))
                     Assert.Equal(glowne.blad_ar.Select(Function(x) x.ToString()), IO.File.ReadAllLines(pliki(6)))
+                    glowne.SaveFileDialog1.FileName = "poprzedni.csv"
                     glowne.Button4.PerformClick()
                     Kliknij(My.Forms.Form2, "Button2")
+                    Assert.Equal("", glowne.SaveFileDialog1.FileName)
                     Assert.DoesNotContain(Application.OpenForms.Cast(Of Form), Function(f) f.Text = "Zapisz")
                 End Sub)
     End Sub
@@ -111,6 +113,7 @@ Public Class GlowneTests
                     Assert.Equal(glowne.dane_podst, serie(0).Points.Select(Function(p) p.YValues(0)))
                     Assert.Equal({30.0, 31.0, 32.0}, serie(1).Points.Select(Function(p) p.XValue))
                     Assert.Equal(WartosciKolumny(glowne.DataGridView1, 2).Cast(Of Double), serie(1).Points.Select(Function(p) p.YValues(0)))
+                    Assert.Equal(WartosciKolumny(glowne.DataGridView1, 2).Cast(Of Double), glowne.Prog_arima)
                 End Sub)
     End Sub
 End Class
