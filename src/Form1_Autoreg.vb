@@ -156,9 +156,11 @@ Public Class Form1_Autoreg
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
 
-        ' The text from InputBox is converted implicitly to Integer; non-numeric input throws
-        ' here.
-        rzadregresji = InputBox("Wprowadź wartość regresji" + vbCrLf + "AR(q), q=", "AR(q), q=??")
+        ' The text from InputBox is converted implicitly to Integer; Anuluj, an empty answer or
+        ' text that is not a number leaves the window as it was.
+        Dim odpowiedz As String = InputBox("Wprowadź wartość regresji" + vbCrLf + "AR(q), q=", "AR(q), q=??")
+        If CastAsNumber(odpowiedz) = False Then Exit Sub
+        rzadregresji = odpowiedz
 
 
         Form1.radregresjaAR = rzadregresji + 1
@@ -289,6 +291,9 @@ Public Class Form1_Autoreg
                 Form1.ruznicowany = poziomRoznicowania > 0
                 Form1.danePrzedRozniocowaniemf1 = danePrzedRozniocowaniem
                 Form1.Button2.Enabled = True
+                ' The grid now gets the totals row and rzadregresji counts the intercept: the next
+                ' fit starts again from Start.
+                Button4.Enabled = False
 
 
                 For h As Integer = 0 To DataGridView1.Rows.Count - 1

@@ -102,9 +102,12 @@ Public Class Form1_Ma
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' The text is converted to Integer implicitly. Button4 needs an order of at least 1 for
-        ' its lag columns and normal equations.
-        rzadregresji = InputBox("Wprowadź wartość regresji", "user imput")
+        ' The text is converted to Integer implicitly. Anuluj, an empty answer, text that is not a
+        ' number or an order below 1 leaves the window as it was: Button4 needs an order of at
+        ' least 1 for its lag columns and normal equations.
+        Dim odpowiedz As String = InputBox("Wprowadź wartość regresji", "user imput")
+        If CastAsNumber(odpowiedz) = False OrElse odpowiedz < 1 Then Exit Sub
+        rzadregresji = odpowiedz
         Form1.radregresjaMA = rzadregresji
         Form1.Label4.Text = rzadregresji
         prog.Clear()
@@ -181,6 +184,8 @@ Public Class Form1_Ma
             Form1.Button3.Enabled = True
             Form1.Button4.Enabled = True
             Form1.prognozu_Ma.Clear()
+            ' The grid now gets the totals row: the next fit starts again from Start.
+            Button4.Enabled = False
 
             Dim czas_start As New Date
             czas_start = Now

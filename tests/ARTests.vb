@@ -75,6 +75,9 @@ Public Class ARTests
                     Kliknij(okno, "Button1", "Button4")
                     Assert.Equal({10.0, 1.0, -1.0}, okno.MacierzOstateczna.Select(Function(x) Math.Round(x, 9)))
                     Assert.Contains("Obliczenia trwały 0 min.", Komunikaty)
+                    ' A second Oblicz would take the totals row for data: it waits for Start.
+                    Kliknij(okno, "Button4")
+                    Assert.Equal({10.0, 1.0, -1.0}, okno.MacierzOstateczna.Select(Function(x) Math.Round(x, 9)))
                     okno.NumericUpDown1.Value = 4
                     Assert.Equal({13.0, 11.5, 8.5, 7.0}, WartosciKolumny(okno.DataGridView2, 1).Select(Function(x) Math.Round(CDbl(x), 9)))
                     Assert.Equal({13, 14, 15, 16}, WartosciKolumny(okno.DataGridView2, 0).Cast(Of Integer))
@@ -120,6 +123,14 @@ Public Class ARTests
                     Kliknij(okno, "Button1", "Button4")
                     Assert.Contains("Nie udało się wyznaczyć macierzy odwrotnej", Komunikaty)
                     Assert.Empty(okno.MacierzOstateczna)
+                End Sub)
+        ' Start answered with Anuluj (an empty answer) or text asks again, the window unchanged.
+        Uruchom(Sub()
+                    Wpisz(Plik("1", "2", "4", "3", "5"), "", "dwa")
+                    Dim okno = OtworzAR()
+                    Kliknij(okno, "Button1", "Button1")
+                    Assert.True(okno.Button1.Enabled)
+                    Assert.Equal(1, okno.DataGridView1.ColumnCount)
                 End Sub)
     End Sub
 

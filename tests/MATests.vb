@@ -22,8 +22,11 @@ Public Class MATests
     Public Sub Oblicz_dopasowuje_MA_bez_wyrazu_wolnego_a_drzewo_prognoz_powtarza_prognozy()
         Uruchom(Sub()
                     Dim okno = OtworzMA(Plik(Sinusoida(12, 0)))
-                    Wpisz("2")
-                    Kliknij(okno, "Button1", "Button4")
+                    ' Start refuses Anuluj (an empty answer) and order 0, and asks again.
+                    Wpisz("", "0", "2")
+                    Kliknij(okno, "Button1", "Button1", "Button1", "Button4")
+                    Assert.Equal({1.0, -1.0}, okno.MacierzOstateczna.Select(Function(x) Math.Round(x, 9)))
+                    Kliknij(okno, "Button4")
                     Assert.Equal({1.0, -1.0}, okno.MacierzOstateczna.Select(Function(x) Math.Round(x, 9)))
                     okno.NumericUpDown1.Value = 3
                     Assert.Equal({3.0, 1.5, -1.5}, WartosciKolumny(okno.DataGridView2, 1).Select(Function(x) Math.Round(CDbl(x), 9)))
