@@ -20,6 +20,7 @@ Public Class Form1
     Public prognozu_Ma As New List(Of Double)
     Private prognozyOstateczne_doroznicowania As New List(Of Double)
     Public danePrzedRozniocowaniemf1 As New List(Of Double)
+    Public poziomRoznicowaniaf1 As Integer = 0
     ''' <summary>
     ''' Selects the forecast branch: when True, forecasts are turned back from differences into
     ''' levels.
@@ -93,8 +94,12 @@ Public Class Form1
                 Dim sumaAR = Me.macierzAR.Item(0)
                 ' The last level acts as the anchor. For example, with a level of 100 and a
                 ' forecast difference of 2.5, the forecast is 102.5, and that becomes the next
-                ' anchor.
+                ' anchor. From level 2 of differencing on, the last level's own earlier differences
+                ' are added too, undoing the AR window's "Różnicuj dane".
                 Dim stalaRoznicowania = Me.prognozyOstateczne_doroznicowania.Item((prognozyOstateczne_doroznicowania.Count - 1))
+                For j = 1 To Me.poziomRoznicowaniaf1 - 1
+                    stalaRoznicowania += Me.prognozyOstateczne_doroznicowania.Item(prognozyOstateczne_doroznicowania.Count - j) - Me.prognozyOstateczne_doroznicowania.Item(prognozyOstateczne_doroznicowania.Count - j - 1)
+                Next
                 For j = 1 To Me.radregresjaAR - 1
                     sumaAR = sumaAR + Me.macierzAR.Item(j) * (Me.prognozyOstateczne_ar.Item(Me.prognozyOstateczne_ar.Count - (j)))
                 Next

@@ -290,6 +290,7 @@ Public Class Form1_Autoreg
                 Form1.dane_podst.Clear()
                 Form1.ruznicowany = poziomRoznicowania > 0
                 Form1.danePrzedRozniocowaniemf1 = danePrzedRozniocowaniem
+                Form1.poziomRoznicowaniaf1 = poziomRoznicowania
                 Form1.Button2.Enabled = True
                 ' The grid now gets the totals row and rzadregresji counts the intercept: the next
                 ' fit starts again from Start.
@@ -722,8 +723,13 @@ Public Class Form1_Autoreg
                             DataGridView2.Rows(i - 1).Cells(0).Value = (kk) + i
 
                             ' Level forecast = last level value + forecast of the transformed
-                            ' series. Each new level is appended, so the next step chains on it.
+                            ' series, plus from level 2 on the last level's own earlier
+                            ' differences, as Button12 took them away. Each new level is
+                            ' appended, so the next step chains on it.
                             Dim prog_roznicowanie As Double = prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - 1)
+                            For g As Integer = 1 To poziomRoznicowania - 1
+                                prog_roznicowanie += prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - g) - prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - g - 1)
+                            Next
                             Dim prog As Double = temp(0)
 
                             For g As Integer = 1 To rzadregresji - 1
@@ -1665,6 +1671,9 @@ Public Class Form1_Autoreg
                     Me.DataGridView2.Rows(i - 1).Cells(0).Value = (khu) + i
 
                     Dim prog_roznicowanie As Double = prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - 1)
+                    For g As Integer = 1 To poziomRoznicowania - 1
+                        prog_roznicowanie += prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - g) - prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - g - 1)
+                    Next
                     Dim prog As Double = MacierzOstateczna(0)
 
                     ' rzadregresji is q+1 here, so g runs over lags 1..q.

@@ -446,6 +446,9 @@ Public Class Form1_Ma
                         DataGridView2.Rows.Add()
                         DataGridView2.Rows(i - 1).Cells(0).Value = licz + i
                         Dim prognoza_po_obliczeniu_one_do_roznicowania As Double = prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - 1)
+                        For j = 1 To poziomRoznicowania - 1
+                            prognoza_po_obliczeniu_one_do_roznicowania += prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - j) - prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - j - 1)
+                        Next
                         Dim prognoza_po_obliczeniu As Double = 0
 
                         For j = 1 To rzadregresji
@@ -454,7 +457,8 @@ Public Class Form1_Ma
                         DataGridView2.Rows(i - 1).Cells(1).Value = prognoza_po_obliczeniu
                         ' Column 2 adds each forecast to the previous value of the undifferenced
                         ' series, so the values accumulate. A last value of 10 with forecasts 0.5
-                        ' and −0.2 gives 10.5, then 10.3.
+                        ' and −0.2 gives 10.5, then 10.3. From level 2 on, the previous value's own
+                        ' earlier differences are added too, as Button12 took them away.
                         DataGridView2.Rows(i - 1).Cells(2).Value = prognoza_po_obliczeniu_one_do_roznicowania + prognoza_po_obliczeniu
                         prognozyOstateczne_doroznicowania.Add(prognoza_po_obliczeniu_one_do_roznicowania + prognoza_po_obliczeniu)
                         prognozyOstateczne.Add(prognoza_po_obliczeniu)
@@ -1074,6 +1078,9 @@ Public Class Form1_Ma
 
                     'WzórProg
                     Dim wzor_autoregresji_prognoza_do_roznicowania As Double = prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - 1)
+                    For j = 1 To poziomRoznicowania - 1
+                        wzor_autoregresji_prognoza_do_roznicowania += prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - j) - prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - j - 1)
+                    Next
                     Dim wzor_autoregresji_prognoza As Double = 0
 
                     For j = 1 To rzadregresji

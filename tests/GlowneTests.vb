@@ -3,13 +3,15 @@
 ''' </summary>
 Public Class GlowneTests
     ''' <summary>
-    ''' AR(q) on Seria(30) from the main window, differenced once when asked, then MA(p) on its
-    ''' residuals.
+    ''' AR(q) on Seria(30) from the main window, differenced the given number of times, then MA(p)
+    ''' on its residuals.
     ''' </summary>
-    Public Shared Sub ARMA(ByVal q As Integer, ByVal p As Integer, Optional ByVal roznicuj As Boolean = False)
+    Public Shared Sub ARMA(ByVal q As Integer, ByVal p As Integer, Optional ByVal roznicuj As Integer = 0)
         Wpisz(Plik(Seria(30)), q.ToString(), p.ToString())
         Dim ar = ARTests.OtworzAR()
-        If roznicuj Then Kliknij(ar, "Button12")
+        For k = 1 To roznicuj
+            Kliknij(ar, "Button12")
+        Next
         Kliknij(ar, "Button1", "Button4")
         My.Forms.Form1.Button2.PerformClick()
         Kliknij(My.Forms.Form1_Ma, "Button1", "Button4")
@@ -48,10 +50,13 @@ Public Class GlowneTests
 
     <Fact>
     Public Sub Liczba_prognoz_wypelnia_tabele_ARMA_a_po_roznicowaniu_w_poziomach()
-        For Each roznicuj In {False, True}
+        For Each roznicuj In {0, 1, 2}
             Uruchom(Sub()
                         ARMA(2, 1, roznicuj)
                         Dim glowne = My.Forms.Form1
+                        Dim szereg = Seria(30).Select(Function(x) CDbl(x))
+                        Dim tabelaAR = My.Forms.Form1_Autoreg.DataGridView2
+                        If roznicuj > 0 Then Assert.Equal(Poziomy(szereg, {CDbl(tabelaAR.Rows(0).Cells(1).Value)}, roznicuj)(0), CDbl(tabelaAR.Rows(0).Cells(2).Value), 9)
                         My.Forms.Form1_Autoreg.NumericUpDown1.Value = 3
                         My.Forms.Form1_Ma.NumericUpDown1.Value = 3
                         glowne.NumericUpDown1.Value = 3
@@ -59,11 +64,9 @@ Public Class GlowneTests
                         Dim prognozyMA = WartosciKolumny(My.Forms.Form1_Ma.DataGridView2, 1).Cast(Of Double).ToList()
                         Assert.Equal(prognozyAR, WartosciKolumny(glowne.DataGridView1, 0).Cast(Of Double))
                         Assert.Equal(prognozyMA, WartosciKolumny(glowne.DataGridView1, 1).Cast(Of Double))
-                        Dim poziom = CDbl(Seria(30).Last())
-                        For h = 0 To 2
-                            poziom += prognozyAR(h) + prognozyMA(h)
-                            Assert.Equal(If(roznicuj, poziom, prognozyAR(h) + prognozyMA(h)), CDbl(glowne.DataGridView1.Rows(h).Cells(2).Value), 9)
-                        Next
+                        Dim sumy = prognozyAR.Zip(prognozyMA, Function(a, m) a + m).ToList()
+                        Assert.Equal(If(roznicuj = 0, sumy, Poziomy(szereg, sumy, roznicuj)), WartosciKolumny(glowne.DataGridView1, 2).Cast(Of Double), New Porownanie(9))
+                        If roznicuj > 0 Then Assert.Equal(Poziomy(szereg, prognozyAR, roznicuj), WartosciKolumny(tabelaAR, 2).Cast(Of Double), New Porownanie(9))
                     End Sub)
         Next
     End Sub

@@ -71,8 +71,15 @@ Public Class MATests
                     Dim okno = OtworzMA(Plik("3", "5", "9", "10", "8", "9", "11", "10"))
                     Kliknij(okno, "Button12")
                     Assert.Equal({3.0, 2.0, 4.0, 1.0, -2.0, 1.0, 2.0, -1.0}, WartosciKolumny(okno.DataGridView1, 0).Cast(Of Double))
+                    Kliknij(okno, "Button12")
                     Wpisz("1")
                     Kliknij(okno, "Button1", "Button4")
+                    ' Forecasts of second differences go back to levels through the last two levels.
+                    Dim szereg = {3.0, 5.0, 9.0, 10.0, 8.0, 9.0, 11.0, 10.0}
+                    Dim tabela = okno.DataGridView2
+                    Assert.Equal(Poziomy(szereg, {CDbl(tabela.Rows(0).Cells(1).Value)}, 2)(0), CDbl(tabela.Rows(0).Cells(2).Value), 9)
+                    okno.NumericUpDown1.Value = 2
+                    Assert.Equal(Poziomy(szereg, WartosciKolumny(tabela, 1).Cast(Of Double), 2), WartosciKolumny(tabela, 2).Cast(Of Double), New Porownanie(9))
                     Dim dane = okno.Wykres2.Series(0).Points
                     Kliknij(okno, "Button8")
                     Assert.Equal({1.0, 7.0}, {dane.First().XValue, dane.Last().XValue})

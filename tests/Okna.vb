@@ -171,6 +171,20 @@ Public Module Okna
     End Function
 
     ''' <summary>
+    ''' The levels that forecasts of the first (poziom 1) or second differences (poziom 2) of the
+    ''' series continue: y(t) = f + y(t-1), or f + 2·y(t-1) - y(t-2).
+    ''' </summary>
+    Public Function Poziomy(ByVal seria As IEnumerable(Of Double), ByVal prognozy As IEnumerable(Of Double), ByVal poziom As Integer) As List(Of Double)
+        Dim wszystkie = seria.ToList()
+        For Each f In prognozy
+            Dim y = f + wszystkie.Last()
+            If poziom = 2 Then y += wszystkie.Last() - wszystkie(wszystkie.Count - 2)
+            wszystkie.Add(y)
+        Next
+        Return wszystkie.Skip(seria.Count()).ToList()
+    End Function
+
+    ''' <summary>
     ''' Writes a file of the given lines in the temporary folder and gives its path.
     ''' </summary>
     Public Function Plik(ByVal ParamArray linie As String()) As String
