@@ -94,7 +94,7 @@ Public Class Form1_Autoreg
                     End If
                 End With
             Catch ex As Exception
-
+                MsgBox("Error: " & ex.Message)
             End Try
 
         Else
@@ -126,7 +126,7 @@ Public Class Form1_Autoreg
                     End If
                 End With
             Catch ex As Exception
-
+                MsgBox("Error: " & ex.Message)
             End Try
 
         End If
@@ -1070,55 +1070,55 @@ Public Class Form1_Autoreg
                 Wykres2.Series(2).Points.Clear()
 
                 'for petla zpiętla skalowania danych giełdowych w ose Y 
-                For i As Integer = wartosc + 1 To low1.Count - 1 - wartosc2
+                For i As Integer = wartosc To low1.Count - 1 - wartosc2
                     If low1.Item(i) < minY Then
                         minY = CType(low1.Item(i), Double)
                     End If
 
                 Next
 
-                For i As Integer = wartosc + 1 To low1.Count - 1 - wartosc2
+                For i As Integer = wartosc To low1.Count - 1 - wartosc2
                     If low1.Item(i) > maxY Then
                         maxY = CType(low1.Item(i), Double)
                     End If
 
                 Next
 
-                For i As Integer = wartosc + 1 To open1.Count - 1 - wartosc2
+                For i As Integer = wartosc To open1.Count - 1 - wartosc2
                     If open1.Item(i) < minY Then
                         minY = CType(open1.Item(i), Double)
                     End If
 
                 Next
 
-                For i As Integer = wartosc + 1 To open1.Count - 1 - wartosc2
+                For i As Integer = wartosc To open1.Count - 1 - wartosc2
                     If open1.Item(i) > maxY Then
                         maxY = CType(open1.Item(i), Double)
                     End If
                 Next
 
-                For i As Integer = wartosc + 1 To close1.Count - 1 - wartosc2
+                For i As Integer = wartosc To close1.Count - 1 - wartosc2
                     If close1.Item(i) < minY Then
                         minY = CType(close1.Item(i), Double)
                     End If
 
                 Next
 
-                For i As Integer = wartosc + 1 To close1.Count - 1 - wartosc2
+                For i As Integer = wartosc To close1.Count - 1 - wartosc2
                     If close1.Item(i) > maxY Then
                         maxY = CType(close1.Item(i), Double)
                     End If
 
                 Next
 
-                For i As Integer = wartosc + 1 To hight1.Count - 1 - wartosc2
+                For i As Integer = wartosc To hight1.Count - 1 - wartosc2
                     If hight1.Item(i) < minY Then
                         minY = CType(hight1.Item(i), Double)
                     End If
 
                 Next
 
-                For i As Integer = wartosc + 1 To hight1.Count - 1 - wartosc2
+                For i As Integer = wartosc To hight1.Count - 1 - wartosc2
                     If hight1.Item(i) > maxY Then
                         maxY = CType(hight1.Item(i), Double)
                     End If

@@ -60,7 +60,7 @@ Public Class Form1_Ma
                     End If
                 End With
             Catch ex As Exception
-
+                MsgBox("Error: " & ex.Message)
             End Try
         Else
             poziomRoznicowania = 0
@@ -87,7 +87,7 @@ Public Class Form1_Ma
                     End If
                 End With
             Catch ex As Exception
-
+                MsgBox("Error: " & ex.Message)
             End Try
         End If
         Button12.Enabled = True
@@ -710,7 +710,7 @@ Public Class Form1_Ma
         Wykres2.Series(1).ChartType = SeriesChartType.Line
         Wykres2.Series(1).Points.Clear()
         Wykres2.Series(1).Color = Color.Red
-        Wykres2.Series(1).Name = "y*t " & (rzadregresji - 1).ToString
+        Wykres2.Series(1).Name = "y*t " & rzadregresji.ToString
         Wykres2.Series(1).BorderWidth = 2
         If TrackBar2.Value = 0 Then
             For i = wartosc To (DataGridView1.Rows.Count - 2 - wartosc2)

@@ -143,7 +143,7 @@ Public Class Form2_Ma
         Wykres2.Series(0).ChartType = DataVisualization.Charting.SeriesChartType.Line
         Wykres2.Series(0).Points.Clear()
         Wykres2.Series(0).Color = Color.Red
-        Wykres2.Series(0).Name = "y*t " + (Form1_Autoreg.rzadregresji - 1).ToString
+        Wykres2.Series(0).Name = "y*t " + Form1_Ma.rzadregresji.ToString
         Wykres2.Series(0).BorderWidth = 2
 
         ' Row 0 holds coefficients, so plotting starts at row 1.
