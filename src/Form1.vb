@@ -96,10 +96,7 @@ Public Class Form1
                 ' forecast difference of 2.5, the forecast is 102.5, and that becomes the next
                 ' anchor. From level 2 of differencing on, the last level's own earlier differences
                 ' are added too, undoing the AR window's "Różnicuj dane".
-                Dim stalaRoznicowania = Me.prognozyOstateczne_doroznicowania.Item((prognozyOstateczne_doroznicowania.Count - 1))
-                For j = 1 To Me.poziomRoznicowaniaf1 - 1
-                    stalaRoznicowania += Me.prognozyOstateczne_doroznicowania.Item(prognozyOstateczne_doroznicowania.Count - j) - Me.prognozyOstateczne_doroznicowania.Item(prognozyOstateczne_doroznicowania.Count - j - 1)
-                Next
+                Dim stalaRoznicowania = KotwicaPoziomu(Me.prognozyOstateczne_doroznicowania, Me.poziomRoznicowaniaf1)
                 For j = 1 To Me.radregresjaAR - 1
                     sumaAR = sumaAR + Me.macierzAR.Item(j) * (Me.prognozyOstateczne_ar.Item(Me.prognozyOstateczne_ar.Count - (j)))
                 Next

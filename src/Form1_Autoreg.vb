@@ -726,10 +726,7 @@ Public Class Form1_Autoreg
                             ' series, plus from level 2 on the last level's own earlier
                             ' differences, as Button12 took them away. Each new level is
                             ' appended, so the next step chains on it.
-                            Dim prog_roznicowanie As Double = prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - 1)
-                            For g As Integer = 1 To poziomRoznicowania - 1
-                                prog_roznicowanie += prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - g) - prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - g - 1)
-                            Next
+                            Dim prog_roznicowanie As Double = KotwicaPoziomu(prognozyOstateczne_doroznicowania, poziomRoznicowania)
                             Dim prog As Double = temp(0)
 
                             For g As Integer = 1 To rzadregresji - 1
@@ -1670,10 +1667,7 @@ Public Class Form1_Autoreg
                     Me.DataGridView2.Rows.Add()
                     Me.DataGridView2.Rows(i - 1).Cells(0).Value = (khu) + i
 
-                    Dim prog_roznicowanie As Double = prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - 1)
-                    For g As Integer = 1 To poziomRoznicowania - 1
-                        prog_roznicowanie += prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - g) - prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - g - 1)
-                    Next
+                    Dim prog_roznicowanie As Double = KotwicaPoziomu(prognozyOstateczne_doroznicowania, poziomRoznicowania)
                     Dim prog As Double = MacierzOstateczna(0)
 
                     ' rzadregresji is q+1 here, so g runs over lags 1..q.

@@ -445,10 +445,7 @@ Public Class Form1_Ma
                     For i = 1 To liczbaporgnoz
                         DataGridView2.Rows.Add()
                         DataGridView2.Rows(i - 1).Cells(0).Value = licz + i
-                        Dim prognoza_po_obliczeniu_one_do_roznicowania As Double = prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - 1)
-                        For j = 1 To poziomRoznicowania - 1
-                            prognoza_po_obliczeniu_one_do_roznicowania += prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - j) - prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - j - 1)
-                        Next
+                        Dim prognoza_po_obliczeniu_one_do_roznicowania As Double = KotwicaPoziomu(prognozyOstateczne_doroznicowania, poziomRoznicowania)
                         Dim prognoza_po_obliczeniu As Double = 0
 
                         For j = 1 To rzadregresji
@@ -1077,10 +1074,7 @@ Public Class Form1_Ma
                     DataGridView2.Rows(i - 1).Cells(0).Value = liczbawierszowwdatagrid + i
 
                     'WzórProg
-                    Dim wzor_autoregresji_prognoza_do_roznicowania As Double = prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - 1)
-                    For j = 1 To poziomRoznicowania - 1
-                        wzor_autoregresji_prognoza_do_roznicowania += prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - j) - prognozyOstateczne_doroznicowania(prognozyOstateczne_doroznicowania.Count - j - 1)
-                    Next
+                    Dim wzor_autoregresji_prognoza_do_roznicowania As Double = KotwicaPoziomu(prognozyOstateczne_doroznicowania, poziomRoznicowania)
                     Dim wzor_autoregresji_prognoza As Double = 0
 
                     For j = 1 To rzadregresji

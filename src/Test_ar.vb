@@ -525,17 +525,15 @@ Public Class Test_ar
         ' A worker that failed leaves partial results: its error is shown instead of them.
         If e.Error IsNot Nothing Then
             MsgBox("Error: " & e.Error.Message)
-            ProgressBar1.Value = 0
-            blokadaOFF()
-            Exit Sub
+        Else
+            dodajAnalizy()
+
+
+            Dim endTime As New DateTime()
+            endTime = DateTime.Now
+            Dim span As TimeSpan = endTime - startTime
+            MsgBox("Test zakończony." + "Obliczenia trwały " + Math.Round(span.TotalMinutes, 1).ToString() + " min.")
         End If
-        dodajAnalizy()
-
-
-        Dim endTime As New DateTime()
-        endTime = DateTime.Now
-        Dim span As TimeSpan = endTime - startTime
-        MsgBox("Test zakończony." + "Obliczenia trwały " + Math.Round(span.TotalMinutes, 1).ToString() + " min.")
 
         ProgressBar1.Value = 0
         blokadaOFF()
