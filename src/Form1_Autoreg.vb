@@ -1003,17 +1003,17 @@ Public Class Form1_Autoreg
 
             For i As Integer = wartosc To prognozyOstateczne.Count - 1 - wartosc2
                 If prognozyOstateczne.Item(i) < minY Then
-                    minY = CType(prognozyOstateczne.Item(i), Double)
+                    minY = prognozyOstateczne.Item(i)
                 ElseIf prognozyOstateczne.Item(i) < minY Then
-                    minY = CType(prognozyOstateczne.Item(i), Double)
+                    minY = prognozyOstateczne.Item(i)
                 End If
 
             Next
             For i As Integer = wartosc To prognozyOstateczne.Count - 1 - wartosc2
                 If prognozyOstateczne.Item(i) > maxY Then
-                    maxY = CType(prognozyOstateczne.Item(i), Double)
+                    maxY = prognozyOstateczne.Item(i)
                 ElseIf prognozyOstateczne.Item(i) > maxY Then
-                    maxY = CType(prognozyOstateczne.Item(i), Double)
+                    maxY = prognozyOstateczne.Item(i)
                 End If
 
             Next
@@ -1069,55 +1069,55 @@ Public Class Form1_Autoreg
                 'for petla zpiętla skalowania danych giełdowych w ose Y 
                 For i As Integer = wartosc To low1.Count - 1 - wartosc2
                     If low1.Item(i) < minY Then
-                        minY = CType(low1.Item(i), Double)
+                        minY = low1.Item(i)
                     End If
 
                 Next
 
                 For i As Integer = wartosc To low1.Count - 1 - wartosc2
                     If low1.Item(i) > maxY Then
-                        maxY = CType(low1.Item(i), Double)
+                        maxY = low1.Item(i)
                     End If
 
                 Next
 
                 For i As Integer = wartosc To open1.Count - 1 - wartosc2
                     If open1.Item(i) < minY Then
-                        minY = CType(open1.Item(i), Double)
+                        minY = open1.Item(i)
                     End If
 
                 Next
 
                 For i As Integer = wartosc To open1.Count - 1 - wartosc2
                     If open1.Item(i) > maxY Then
-                        maxY = CType(open1.Item(i), Double)
+                        maxY = open1.Item(i)
                     End If
                 Next
 
                 For i As Integer = wartosc To close1.Count - 1 - wartosc2
                     If close1.Item(i) < minY Then
-                        minY = CType(close1.Item(i), Double)
+                        minY = close1.Item(i)
                     End If
 
                 Next
 
                 For i As Integer = wartosc To close1.Count - 1 - wartosc2
                     If close1.Item(i) > maxY Then
-                        maxY = CType(close1.Item(i), Double)
+                        maxY = close1.Item(i)
                     End If
 
                 Next
 
                 For i As Integer = wartosc To hight1.Count - 1 - wartosc2
                     If hight1.Item(i) < minY Then
-                        minY = CType(hight1.Item(i), Double)
+                        minY = hight1.Item(i)
                     End If
 
                 Next
 
                 For i As Integer = wartosc To hight1.Count - 1 - wartosc2
                     If hight1.Item(i) > maxY Then
-                        maxY = CType(hight1.Item(i), Double)
+                        maxY = hight1.Item(i)
                     End If
 
                 Next
@@ -1136,8 +1136,8 @@ Public Class Form1_Autoreg
             End If
 
             'wpisywanie skalowania w ose Y
-            Wykres2.ChartAreas(0).AxisY.Minimum = Val(minY)
-            Wykres2.ChartAreas(0).AxisY.Maximum = Val(maxY)
+            Wykres2.ChartAreas(0).AxisY.Minimum = minY
+            Wykres2.ChartAreas(0).AxisY.Maximum = maxY
 
 
             If TrackBar2.Value = 0 Then 'sprawdzanie czy jest wyświetlanie danych z bajerami (mama na myśli prognozy przsunięte)
@@ -1810,9 +1810,9 @@ Public Class Form1_Autoreg
             DataGridView1.RowHeadersWidth = 131
             Dim b As System.Drawing.Brush = SystemBrushes.ControlText
 
-            If CDbl(strRowNumber) < ListaDat.Count Then
+            If e.RowIndex < ListaDat.Count Then
 
-                e.Graphics.DrawString(ListaDat(CInt(strRowNumber)), Me.Font, CType(b, System.Drawing.Brush), e.RowBounds.Location.X + 15, e.RowBounds.Location.Y + ((e.RowBounds.Height - sizeF.Height) / 2))
+                e.Graphics.DrawString(ListaDat(e.RowIndex), Me.Font, b, e.RowBounds.Location.X + 15, e.RowBounds.Location.Y + ((e.RowBounds.Height - sizeF.Height) / 2))
             End If
 
         End If

@@ -676,8 +676,8 @@ Public Class Form1_Ma
             End If
         Next
 
-        Wykres2.ChartAreas(0).AxisY.Minimum = Val(min)
-        Wykres2.ChartAreas(0).AxisY.Maximum = Val(max)
+        Wykres2.ChartAreas(0).AxisY.Minimum = min
+        Wykres2.ChartAreas(0).AxisY.Maximum = max
 
         ' Labels and markers appear only when dane.Count − 3 minus both cuts is 20 or less.
         If dane.Count - 3 - wartosc - wartosc2 <= 20 Then
@@ -1193,8 +1193,8 @@ Public Class Form1_Ma
             DataGridView1.RowHeadersWidth = 131
             Dim brush As Brush = SystemBrushes.ControlText
 
-            If CDbl(RowNumber) < ListaDat.Count Then
-                e.Graphics.DrawString(ListaDat(CInt(RowNumber)), Me.Font, brush, e.RowBounds.Location.X + 15, e.RowBounds.Location.Y + ((e.RowBounds.Height - size.Height) / 2))
+            If e.RowIndex < ListaDat.Count Then
+                e.Graphics.DrawString(ListaDat(e.RowIndex), Me.Font, brush, e.RowBounds.Location.X + 15, e.RowBounds.Location.Y + ((e.RowBounds.Height - size.Height) / 2))
             End If
 
         End If

@@ -110,8 +110,8 @@ Public Class Form2_Autoreg
             Next
 
             Wykres2.ChartAreas(0).AxisY.LabelStyle.Format = "N2"
-            Wykres2.ChartAreas(0).AxisY.Minimum = Val(minY)
-            Wykres2.ChartAreas(0).AxisY.Maximum = Val(maxY)
+            Wykres2.ChartAreas(0).AxisY.Minimum = minY
+            Wykres2.ChartAreas(0).AxisY.Maximum = maxY
 
             If Form1_Autoreg.liczbaporgnoz <= 20 Then
                 Wykres2.Series(0).IsValueShownAsLabel = True

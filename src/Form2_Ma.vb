@@ -127,8 +127,8 @@ Public Class Form2_Ma
 
         Next
 
-        Wykres2.ChartAreas(0).AxisY.Minimum = Val(min)
-        Wykres2.ChartAreas(0).AxisY.Maximum = Val(max)
+        Wykres2.ChartAreas(0).AxisY.Minimum = min
+        Wykres2.ChartAreas(0).AxisY.Maximum = max
 
         If Form1_Ma.liczbaporgnoz <= 20 Then
             Wykres2.Series(0).IsValueShownAsLabel = True
