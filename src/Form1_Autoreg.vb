@@ -1602,7 +1602,6 @@ Public Class Form1_Autoreg
     End Sub
 
     Private Sub DataGridView1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles DataGridView1.DragEnter
-        Dim formats As String() = e.Data.GetFormats()
         If e.Data.GetDataPresent("Text") Then
             e.Effect = DragDropEffects.Copy
         Else

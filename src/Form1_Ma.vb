@@ -212,8 +212,6 @@ Public Class Form1_Ma
 
             'TworzTabelke
             Dim records As New Dictionary(Of Integer, List(Of Double))
-            Dim regresja As Boolean = True
-            Dim suma_yi As Double = 0.0
 
 
             For i = 1 To rzadregresji
@@ -267,10 +265,7 @@ Public Class Form1_Ma
 
                     Dim dzielnik As Double = 0
                     For i = 0 To (DataGridView1.Rows.Count - 2 - rzadregresji)
-                        Dim wsp As Double = records(j)(i)
-                        Dim wsp_dwa As Double = records(jj)(i)
-                        Dim rozniceKwadrat As Double = wsp * wsp_dwa
-                        dzielnik = dzielnik + rozniceKwadrat
+                        dzielnik = dzielnik + records(j)(i) * records(jj)(i)
                     Next
 
                     gD(jj - 1, j - 1) = dzielnik
@@ -312,12 +307,10 @@ Public Class Form1_Ma
                 liczba = liczba + 1
             Next
             Dim macierz(rzadregresji, rzadregresji) As Double
-            Dim lu As Integer
             Dim o As Integer
             ' ludist overwrites gD with its LU factors, so gD no longer holds the cross-products
             ' after this call.
-            lu = ludist(rzadregresji, gD)
-            If lu = 1 Then
+            If ludist(rzadregresji, gD) = 1 Then
                 ' Starting from the identity makes the column-by-column solve turn macierz into
                 ' the inverse of gD.
                 For I = 0 To rzadregresji
@@ -328,9 +321,7 @@ Public Class Form1_Ma
                 Next
                 o = 1
                 For I = 0 To rzadregresji - 1
-                    Dim u As Integer
-                    u = lusolve(I, rzadregresji, gD, macierz)
-                    If u = 0 Then
+                    If lusolve(I, rzadregresji, gD, macierz) = 0 Then
                         o = 0
                         Exit For
                     End If
@@ -340,7 +331,6 @@ Public Class Form1_Ma
 
             End If
             If (o = 1) Then
-                Dim tab_istot_jedynek As Integer = DataGridView1.Rows.Count - 2 - rzadregresji
                 Dim b_macierzy_abc(rzadregresji - 1) As Double
                 For i = 0 To rzadregresji - 1
                     Dim przechowywuje_macierz_b As Double = 0.0
@@ -897,7 +887,6 @@ Public Class Form1_Ma
         End If
 
         Dim czyWpkowadziDane As New List(Of Double)
-        Dim rec_yi As New List(Of Double)
         Dim kolumna_nazwa As String
         If CheckBox1.Checked = True Then
 
@@ -1013,8 +1002,6 @@ Public Class Form1_Ma
     End Sub
 
     Private Sub DataGridView1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles DataGridView1.DragEnter
-        Dim formats As String() = e.Data.GetFormats()
-
         ' Only text drops are accepted.
         If e.Data.GetDataPresent("Text") Then
             e.Effect = DragDropEffects.Copy

@@ -59,7 +59,6 @@ Public Class Form2_Autoreg
 
             Next
 
-            Dim licznik As Integer = 0
             ' Row i has i-1 earlier forecasts among its lags, so only those cells are coloured.
             ' Once i reaches rzadregresji every lag is a forecast.
             For i = 1 To Me.DataGridView1.Rows.Count - 1

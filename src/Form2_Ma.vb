@@ -67,8 +67,6 @@ Public Class Form2_Ma
 
             Next
 
-            Dim kontrol As Integer = 0
-
             For i As Integer = 1 To DataGridView1.Rows.Count - 1
 
                 ' LightCoral marks lag cells that hold earlier forecasts rather than input data.
@@ -105,8 +103,8 @@ Public Class Form2_Ma
 
     Private Sub tworz_wykres(ByVal wartosc As Integer, wartosc2 As Integer)
 
-        Dim min As Double = New Double
-        Dim max As Double = New Double
+        Dim min As Double = 0
+        Dim max As Double = 0
 
         min = prognozyOstateczne(prognozyOstateczne.Count - 1)
         max = prognozyOstateczne(prognozyOstateczne.Count - 1)

@@ -94,8 +94,6 @@ Public Class Form4_ar
 
 
         Dim minGr, maxGr As Double
-        minGr = Nothing
-        maxGr = Nothing
 
         ' This throws if dane and prognozy are both empty.
         minGr = listagr.Item(0) : maxGr = listagr.Item(0)

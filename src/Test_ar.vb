@@ -735,8 +735,7 @@ Public Class Test_ar
                 licz = licz + 1
             End If
         Next
-        Dim ilo As Integer = licz
-        DataGridView2.Rows(0).Cells(0).Value = ilo
+        DataGridView2.Rows(0).Cells(0).Value = licz
 
         Dim dane_sre As Double = 0
 
