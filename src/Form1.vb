@@ -6,8 +6,8 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Public Class Form1
     Public ar_wspolczynniki As New List(Of Double)
     Public ma_wspolczynniki As New List(Of Double)
-    Public radregresjaAR As Integer
-    Public radregresjaMA As Integer
+    Public rzadregresjiAR As Integer
+    Public rzadregresjiMA As Integer
     Public prognozyOstateczne_ar As New List(Of Double)
     Public prognozyOstateczne_ma As New List(Of Double)
     Public dane_podst As New List(Of Double)
@@ -15,17 +15,17 @@ Public Class Form1
     Public macierzAR As New List(Of Double)
     Public macierzMA As New List(Of Double)
     Public Prog_arima As New List(Of Double)
-    Private liczbaporgnoz = 0
-    Public prognozu_AR As New List(Of Double)
-    Public prognozu_Ma As New List(Of Double)
+    Private liczbaprognoz = 0
+    Public prognozy_AR As New List(Of Double)
+    Public prognozy_Ma As New List(Of Double)
     Private prognozyOstateczne_doroznicowania As New List(Of Double)
-    Public danePrzedRozniocowaniemf1 As New List(Of Double)
+    Public danePrzedRoznicowaniemf1 As New List(Of Double)
     Public poziomRoznicowaniaf1 As Integer = 0
     ''' <summary>
     ''' Selects the forecast branch: when True, forecasts are turned back from differences into
     ''' levels.
     ''' </summary>
-    Public ruznicowany As Boolean = False
+    Public roznicowany As Boolean = False
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Form1_Autoreg.Show()
     End Sub
@@ -36,7 +36,7 @@ Public Class Form1
    
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged
         Me.Prog_arima.Clear()
-        If ruznicowany = False Then
+        If roznicowany = False Then
             Me.prognozyOstateczne_ar.Clear()
             Me.prognozyOstateczne_ma.Clear()
             ' The history lists are rebuilt from the observed data on every change, so each
@@ -48,21 +48,21 @@ Public Class Form1
                 Me.prognozyOstateczne_ma.Add(Me.blad_ar.Item(h))
             Next
             Me.DataGridView1.Rows.Clear()
-            Me.liczbaporgnoz = Me.NumericUpDown1.Value
+            Me.liczbaprognoz = Me.NumericUpDown1.Value
             ' A value of zero adds no rows and leaves the table empty.
-            For h As Integer = 1 To Me.liczbaporgnoz
+            For h As Integer = 1 To Me.liczbaprognoz
                 Me.DataGridView1.Rows.Add()
                 Dim sumaMA = 0.0
-                ' Element 0 is the intercept, so only radregresjaAR - 1 lagged terms follow.
+                ' Element 0 is the intercept, so only rzadregresjiAR - 1 lagged terms follow.
                 Dim sumaAR = Me.macierzAR.Item(0)
                 ' Term j uses the j-th most recent value, so j = 1 reads the last element. The
-                ' lists need at least radregresjaAR - 1 items.
-                For j = 1 To Me.radregresjaAR - 1
+                ' lists need at least rzadregresjiAR - 1 items.
+                For j = 1 To Me.rzadregresjiAR - 1
                     sumaAR = sumaAR + Me.macierzAR.Item(j) * (Me.prognozyOstateczne_ar.Item(Me.prognozyOstateczne_ar.Count - (j)))
                 Next
                 ' MA coefficient j - 1 multiplies the j-th most recent residual. This needs at
-                ' least radregresjaMA residuals.
-                For j = 1 To Me.radregresjaMA
+                ' least rzadregresjiMA residuals.
+                For j = 1 To Me.rzadregresjiMA
                     sumaMA = sumaMA + Me.macierzMA.Item((j - 1)) * (Me.prognozyOstateczne_ma.Item(Me.prognozyOstateczne_ma.Count - j))
                 Next
                 Me.DataGridView1.Rows.Item(h - 1).Cells(0).Value = sumaAR
@@ -85,10 +85,10 @@ Public Class Form1
                 Me.prognozyOstateczne_ma.Add(Me.blad_ar.Item(h))
             Next
             ' The levels before differencing; the last of them is the first anchor.
-            Me.prognozyOstateczne_doroznicowania.AddRange(Me.danePrzedRozniocowaniemf1)
+            Me.prognozyOstateczne_doroznicowania.AddRange(Me.danePrzedRoznicowaniemf1)
             Me.DataGridView1.Rows.Clear()
-            Me.liczbaporgnoz = Me.NumericUpDown1.Value
-            For h As Integer = 1 To Me.liczbaporgnoz
+            Me.liczbaprognoz = Me.NumericUpDown1.Value
+            For h As Integer = 1 To Me.liczbaprognoz
                 Me.DataGridView1.Rows.Add()
                 Dim sumaMA = 0.0
                 Dim sumaAR = Me.macierzAR.Item(0)
@@ -97,10 +97,10 @@ Public Class Form1
                 ' anchor. From level 2 of differencing on, the last level's own earlier differences
                 ' are added too, undoing the AR window's "Różnicuj dane".
                 Dim stalaRoznicowania = KotwicaPoziomu(Me.prognozyOstateczne_doroznicowania, Me.poziomRoznicowaniaf1)
-                For j = 1 To Me.radregresjaAR - 1
+                For j = 1 To Me.rzadregresjiAR - 1
                     sumaAR = sumaAR + Me.macierzAR.Item(j) * (Me.prognozyOstateczne_ar.Item(Me.prognozyOstateczne_ar.Count - (j)))
                 Next
-                For j = 1 To Me.radregresjaMA
+                For j = 1 To Me.rzadregresjiMA
                     sumaMA = sumaMA + Me.macierzMA.Item((j - 1)) * (Me.prognozyOstateczne_ma.Item(Me.prognozyOstateczne_ma.Count - j))
                 Next
                 Me.DataGridView1.Rows.Item(h - 1).Cells(0).Value = sumaAR
@@ -147,14 +147,14 @@ Public Class Form1
             Case 5
                 If Me.SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Dim file As New System.IO.StreamWriter(Me.SaveFileDialog1.FileName, False)
-                    file.Write("Współczynniki AR(" + (Me.radregresjaAR - 1).ToString + ")")
+                    file.Write("Współczynniki AR(" + (Me.rzadregresjiAR - 1).ToString + ")")
                     file.Write(Environment.NewLine)
                     For i = 0 To Me.macierzAR.Count - 1
                         ' Numbers are written in the current culture's format.
                         file.Write(Me.macierzAR.Item(i))
                         file.Write(Environment.NewLine)
                     Next
-                    file.Write("Współczynniki MA(" + Me.radregresjaMA.ToString + ")")
+                    file.Write("Współczynniki MA(" + Me.rzadregresjiMA.ToString + ")")
                     file.Write(Environment.NewLine)
                     For i = 0 To Me.macierzMA.Count - 1
                         file.Write(Me.macierzMA.Item(i))
@@ -165,11 +165,11 @@ Public Class Form1
             Case 6
                 If Me.SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Dim file As New System.IO.StreamWriter(Me.SaveFileDialog1.FileName, False)
-                    For i = 0 To Me.prognozu_Ma.Count - 1
+                    For i = 0 To Me.prognozy_Ma.Count - 1
                         ' Observation minus the combined fit. The i-th MA fit lines up with the AR
-                        ' fit radregresjaMA places later and with the observation q + radregresjaMA
-                        ' places later (q = radregresjaAR - 1).
-                        file.Write(Me.dane_podst.Item(i + Me.radregresjaAR - 1 + Me.radregresjaMA) - (Me.prognozu_AR.Item(i + Me.radregresjaMA) + Me.prognozu_Ma.Item(i)))
+                        ' fit rzadregresjiMA places later and with the observation q + rzadregresjiMA
+                        ' places later (q = rzadregresjiAR - 1).
+                        file.Write(Me.dane_podst.Item(i + Me.rzadregresjiAR - 1 + Me.rzadregresjiMA) - (Me.prognozy_AR.Item(i + Me.rzadregresjiMA) + Me.prognozy_Ma.Item(i)))
                         file.Write(Environment.NewLine)
                     Next
                     file.Close()
@@ -177,8 +177,8 @@ Public Class Form1
             Case 7
                 If Me.SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                     Dim file As New System.IO.StreamWriter(Me.SaveFileDialog1.FileName, False)
-                    For i = 0 To Me.prognozu_AR.Count - 1
-                        file.Write(Me.dane_podst.Item(i + Me.radregresjaAR - 1) - Me.prognozu_AR.Item(i))
+                    For i = 0 To Me.prognozy_AR.Count - 1
+                        file.Write(Me.dane_podst.Item(i + Me.rzadregresjiAR - 1) - Me.prognozy_AR.Item(i))
                         file.Write(Environment.NewLine)
                     Next
                     file.Close()

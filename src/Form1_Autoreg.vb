@@ -5,12 +5,12 @@ Imports System.IO
 
 Public Class Form1_Autoreg
 
-    Public ostrzerzenie As Boolean = False
+    Public ostrzezenie As Boolean = False
     Private pozycja As Boolean = True
     Public rzadregresji As Integer = 0
     Private filename As String
 
-    Public liczbaporgnoz As Integer = 1
+    Public liczbaprognoz As Integer = 1
 
     Private prognozyOstateczne As New List(Of Double)
     Private prognozyOstateczne_doroznicowania As New List(Of Double)
@@ -31,10 +31,10 @@ Public Class Form1_Autoreg
     Public low1 As New List(Of Double)
     Public close1 As New List(Of Double)
     Public open1 As New List(Of Double)
-    Public hight1 As New List(Of Double)
+    Public high1 As New List(Of Double)
 
     Public poziomRoznicowania As Integer = 0
-    Public danePrzedRozniocowaniem As New List(Of Double)
+    Public danePrzedRoznicowaniem As New List(Of Double)
 
     Private danegieldowe As Boolean = False
 
@@ -57,7 +57,7 @@ Public Class Form1_Autoreg
 
         ' New data: the series before transforming is captured afresh and the transforms count
         ' from zero, as poziomRoznicowania does below.
-        danePrzedRozniocowaniem.Clear()
+        danePrzedRoznicowaniem.Clear()
         danePoczatkowe = False
         Przyrostylogarytmow = 0
         Przyrostywzgledny = 0
@@ -82,7 +82,7 @@ Public Class Form1_Autoreg
                         low1.Clear()
                         close1.Clear()
                         open1.Clear()
-                        hight1.Clear()
+                        high1.Clear()
                         TworzTabele_MT4(filename)
                         daneZMT4 = True
                         Button1.Enabled = True
@@ -146,7 +146,7 @@ Public Class Form1_Autoreg
     Private Sub TworzTabele_MT4(ByVal filename As String)
         For Each slupek As Double() In CzytajMT4(filename, ListaDat)
             open1.Add(slupek(0))
-            hight1.Add(slupek(1))
+            high1.Add(slupek(1))
             low1.Add(slupek(2))
             close1.Add(slupek(3))
         Next
@@ -163,7 +163,7 @@ Public Class Form1_Autoreg
         rzadregresji = odpowiedz
 
 
-        Form1.radregresjaAR = rzadregresji + 1
+        Form1.rzadregresjiAR = rzadregresji + 1
         Form1.Label3.Text = rzadregresji.ToString
 
 
@@ -259,7 +259,7 @@ Public Class Form1_Autoreg
 
             Me.Cursor = Cursors.WaitCursor
 
-            Form1.prognozu_AR.Clear()
+            Form1.prognozy_AR.Clear()
 
             Dim macierz(rzadregresji, rzadregresji) As Double
             Dim macierzAB(rzadregresji) As Double
@@ -288,8 +288,8 @@ Public Class Form1_Autoreg
                 Form1.blad_ar.Clear()
                 dane.Clear()
                 Form1.dane_podst.Clear()
-                Form1.ruznicowany = poziomRoznicowania > 0
-                Form1.danePrzedRozniocowaniemf1 = danePrzedRozniocowaniem
+                Form1.roznicowany = poziomRoznicowania > 0
+                Form1.danePrzedRoznicowaniemf1 = danePrzedRoznicowaniem
                 Form1.poziomRoznicowaniaf1 = poziomRoznicowania
                 Form1.Button2.Enabled = True
                 ' The grid now gets the totals row and rzadregresji counts the intercept: the next
@@ -615,7 +615,7 @@ Public Class Form1_Autoreg
                         DataGridView1.Rows(rzadregresji - 1 + x).Cells(DataGridView1.ColumnCount - 2).Value = suma8
                         DataGridView1.Rows(rzadregresji - 1 + x).Cells(DataGridView1.ColumnCount - 2).Style.BackColor = Color.LightBlue
                         suma9 += suma8
-                        Form1.prognozu_AR.Add(suma8)
+                        Form1.prognozy_AR.Add(suma8)
                     Next
 
                     '------------------------zapis sumy----------
@@ -673,9 +673,9 @@ Public Class Form1_Autoreg
                         End If
 
                         DataGridView2.Rows.Clear()
-                        liczbaporgnoz = Convert.ToInt32(NumericUpDown1.Value)
+                        liczbaprognoz = Convert.ToInt32(NumericUpDown1.Value)
 
-                        For i As Integer = 1 To liczbaporgnoz
+                        For i As Integer = 1 To liczbaprognoz
                             DataGridView2.Rows.Add()
                             ' kk is still n here, so forecasts are numbered n+1, n+2, … on a
                             ' 1-based count.
@@ -714,10 +714,10 @@ Public Class Form1_Autoreg
 
                         DataGridView2.Rows.Clear()
 
-                        liczbaporgnoz = Convert.ToInt32(NumericUpDown1.Value)
+                        liczbaprognoz = Convert.ToInt32(NumericUpDown1.Value)
 
 
-                        For i As Integer = 1 To liczbaporgnoz
+                        For i As Integer = 1 To liczbaprognoz
 
                             DataGridView2.Rows.Add()
                             DataGridView2.Rows(i - 1).Cells(0).Value = (kk) + i
@@ -956,8 +956,8 @@ Public Class Form1_Autoreg
             prognozyOstateczne.Add(DataGridView1.Rows(g).Cells(0).Value)
         Next
         If poziomRoznicowania > 0 Then
-            For g As Integer = 0 To danePrzedRozniocowaniem.Count - 1
-                prognozyOstateczne_doroznicowania.Add(danePrzedRozniocowaniem(g))
+            For g As Integer = 0 To danePrzedRoznicowaniem.Count - 1
+                prognozyOstateczne_doroznicowania.Add(danePrzedRoznicowaniem(g))
             Next
         End If
 
@@ -979,11 +979,11 @@ Public Class Form1_Autoreg
 
         ' Above 10000 points chart drawing is switched off through CheckBox4, which tworz_wykres
         ' checks first.
-        If (dane.Count + liczbaporgnoz - 3) > 10000 Then
+        If (dane.Count + liczbaprognoz - 3) > 10000 Then
             CheckBox4.Checked = True
         End If
-        TrackBar1.Maximum = dane.Count + liczbaporgnoz - 2
-        TrackBar2.Maximum = dane.Count + liczbaporgnoz - 2
+        TrackBar1.Maximum = dane.Count + liczbaprognoz - 2
+        TrackBar2.Maximum = dane.Count + liczbaprognoz - 2
 
     End Sub
 
@@ -1108,24 +1108,24 @@ Public Class Form1_Autoreg
 
                 Next
 
-                For i As Integer = wartosc To hight1.Count - 1 - wartosc2
-                    If hight1.Item(i) < minY Then
-                        minY = hight1.Item(i)
+                For i As Integer = wartosc To high1.Count - 1 - wartosc2
+                    If high1.Item(i) < minY Then
+                        minY = high1.Item(i)
                     End If
 
                 Next
 
-                For i As Integer = wartosc To hight1.Count - 1 - wartosc2
-                    If hight1.Item(i) > maxY Then
-                        maxY = hight1.Item(i)
+                For i As Integer = wartosc To high1.Count - 1 - wartosc2
+                    If high1.Item(i) > maxY Then
+                        maxY = high1.Item(i)
                     End If
 
                 Next
 
                 ' Stock series take their Y values in the order high, low, open, close.
-                For i As Integer = wartosc To hight1.Count - 1 - wartosc2
+                For i As Integer = wartosc To high1.Count - 1 - wartosc2
 
-                    Wykres2.Series(2).Points.AddXY(i, hight1.Item(i), low1.Item(i), open1.Item(i), close1.Item(i))
+                    Wykres2.Series(2).Points.AddXY(i, high1.Item(i), low1.Item(i), open1.Item(i), close1.Item(i))
                 Next
 
 
@@ -1158,7 +1158,7 @@ Public Class Form1_Autoreg
                     Wykres2.Series(1).Points.AddXY(i, DataGridView1(DataGridView1.ColumnCount - 4, i).Value)
                 Next
 
-                For i As Integer = 0 To liczbaporgnoz - 1
+                For i As Integer = 0 To liczbaprognoz - 1
                     Wykres2.Series(1).Points.AddXY(DataGridView2.Rows(i).Cells(0).Value - 1, DataGridView2.Rows(i).Cells(1).Value)
                 Next
 
@@ -1437,7 +1437,7 @@ Public Class Form1_Autoreg
             daneZMT4 = False
             DataGridView1.RowHeadersWidth = 41 'defaoultowa wartość
             poziomRoznicowania = 0
-            danePrzedRozniocowaniem.Clear()
+            danePrzedRoznicowaniem.Clear()
             danePoczatkowe = False
             Przyrostylogarytmow = 0
             Przyrostywzgledny = 0
@@ -1495,7 +1495,7 @@ Public Class Form1_Autoreg
         DataGridView1.AllowUserToAddRows = True
         pozycja = True
         rzadregresji = 0
-        liczbaporgnoz = 1
+        liczbaprognoz = 1
 
         prognozyOstateczne.Clear()
         records.Clear()
@@ -1617,9 +1617,9 @@ Public Class Form1_Autoreg
 
 
         ' Same 65535 cell budget as in Button1_Click. rzadregresji is q+1 here.
-        If (rzadregresji + 2) * (liczbaporgnoz + 1) >= 65535 Then
+        If (rzadregresji + 2) * (liczbaprognoz + 1) >= 65535 Then
 
-            MsgBox("Niestety ale liczba prognoz i liczba prognoz generują większą niż dopuszczalną liczbę komórek którą można wyświetlić w DatagridView, wybierz mniejszy rząd regresji lub mniejszą ilość prognoz. Aktualny stan wypełnienia komurek to: " + ((2 * liczbaporgnoz + 1) + (rzadregresji * liczbaporgnoz) + 1).ToString)
+            MsgBox("Niestety ale liczba prognoz i liczba prognoz generują większą niż dopuszczalną liczbę komórek którą można wyświetlić w DatagridView, wybierz mniejszy rząd regresji lub mniejszą ilość prognoz. Aktualny stan wypełnienia komurek to: " + ((2 * liczbaprognoz + 1) + (rzadregresji * liczbaprognoz) + 1).ToString)
 
         Else
             Form2_Autoreg.Show()
@@ -1657,12 +1657,12 @@ Public Class Form1_Autoreg
                 Dim khu As Integer = DataGridView1.Rows.Count - 1
                 For i As Integer = 0 To DataGridView1.Rows.Count - 2
                     prognozyOstateczne.Add(DataGridView1.Rows(i).Cells(0).Value)
-                    prognozyOstateczne_doroznicowania.Add(danePrzedRozniocowaniem.Item(i))
+                    prognozyOstateczne_doroznicowania.Add(danePrzedRoznicowaniem.Item(i))
                 Next
 
                 Me.DataGridView2.Rows.Clear()
-                Me.liczbaporgnoz = Convert.ToInt32(NumericUpDown1.Value)
-                For i As Integer = 1 To Me.liczbaporgnoz
+                Me.liczbaprognoz = Convert.ToInt32(NumericUpDown1.Value)
+                For i As Integer = 1 To Me.liczbaprognoz
                     Me.DataGridView2.Rows.Add()
                     Me.DataGridView2.Rows(i - 1).Cells(0).Value = (khu) + i
 
@@ -1691,8 +1691,8 @@ Public Class Form1_Autoreg
                 Next
 
                 Me.DataGridView2.Rows.Clear()
-                Me.liczbaporgnoz = Convert.ToInt32(NumericUpDown1.Value)
-                For i As Integer = 1 To Me.liczbaporgnoz
+                Me.liczbaprognoz = Convert.ToInt32(NumericUpDown1.Value)
+                For i As Integer = 1 To Me.liczbaprognoz
                     Me.DataGridView2.Rows.Add()
                     Me.DataGridView2.Rows(i - 1).Cells(0).Value = (khu) + i
 
@@ -1722,13 +1722,13 @@ Public Class Form1_Autoreg
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         ' Moves a cut only while the two cuts together leave more than two points of observations
         ' plus forecasts.
-        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaporgnoz - 2 Then
+        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaprognoz - 2 Then
 
             If TrackBar1.Value <> TrackBar1.Maximum Then
 
                 TrackBar1.Value += 1
                 tworz_wykres(TrackBar1.Value, TrackBar2.Value)
-                Me.Label5.Text = "X1: " & ((dane.Count + liczbaporgnoz) - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & ((dane.Count + liczbaporgnoz) - 1 - TrackBar2.Value).ToString
+                Me.Label5.Text = "X1: " & ((dane.Count + liczbaprognoz) - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & ((dane.Count + liczbaprognoz) - 1 - TrackBar2.Value).ToString
             End If
 
         Else
@@ -1738,12 +1738,12 @@ Public Class Form1_Autoreg
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaporgnoz - 2 Then
+        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaprognoz - 2 Then
 
             If TrackBar1.Value <> 0 Then
                 TrackBar1.Value -= 1
                 tworz_wykres(TrackBar1.Value, TrackBar2.Value)
-                Me.Label5.Text = "X1: " & ((dane.Count + liczbaporgnoz) - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & ((dane.Count + liczbaporgnoz) - 1 - TrackBar2.Value).ToString
+                Me.Label5.Text = "X1: " & ((dane.Count + liczbaprognoz) - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & ((dane.Count + liczbaprognoz) - 1 - TrackBar2.Value).ToString
             End If
 
         Else
@@ -1753,12 +1753,12 @@ Public Class Form1_Autoreg
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaporgnoz - 2 Then
+        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaprognoz - 2 Then
 
             If TrackBar2.Value <> 0 Then
                 TrackBar2.Value -= 1
                 tworz_wykres(TrackBar1.Value, TrackBar2.Value)
-                Me.Label5.Text = "X1: " & ((dane.Count + liczbaporgnoz) - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & ((dane.Count + liczbaporgnoz) - 1 - TrackBar2.Value).ToString
+                Me.Label5.Text = "X1: " & ((dane.Count + liczbaprognoz) - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & ((dane.Count + liczbaprognoz) - 1 - TrackBar2.Value).ToString
             End If
 
         Else
@@ -1767,12 +1767,12 @@ Public Class Form1_Autoreg
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaporgnoz - 2 Then
+        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaprognoz - 2 Then
 
             If TrackBar2.Value <> TrackBar2.Maximum Then
                 TrackBar2.Value += 1
                 tworz_wykres(TrackBar1.Value, TrackBar2.Value)
-                Me.Label5.Text = "X1: " & ((dane.Count + liczbaporgnoz) - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & ((dane.Count + liczbaporgnoz) - 1 - TrackBar2.Value).ToString
+                Me.Label5.Text = "X1: " & ((dane.Count + liczbaprognoz) - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & ((dane.Count + liczbaprognoz) - 1 - TrackBar2.Value).ToString
             End If
 
         Else
@@ -1787,14 +1787,14 @@ Public Class Form1_Autoreg
     End Sub
 
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
-        TrackBar1.Maximum = dane.Count + liczbaporgnoz - 3
-        TrackBar2.Maximum = dane.Count + liczbaporgnoz - 3
+        TrackBar1.Maximum = dane.Count + liczbaprognoz - 3
+        TrackBar2.Maximum = dane.Count + liczbaprognoz - 3
 
         TrackBar1.Value = 0
         TrackBar2.Value = 0
 
         tworz_wykres(0, 0)
-        Me.Label5.Text = "X1: " & (dane.Count + liczbaporgnoz - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & (dane.Count + liczbaporgnoz - 1 - TrackBar2.Value).ToString
+        Me.Label5.Text = "X1: " & (dane.Count + liczbaprognoz - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & (dane.Count + liczbaprognoz - 1 - TrackBar2.Value).ToString
     End Sub
 
     Private Sub DataGridView1_RowPostPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs) Handles DataGridView1.RowPostPaint
@@ -1848,7 +1848,7 @@ Public Class Form1_Autoreg
         If danePoczatkowe = False Then
 
             For i As Integer = 0 To DataGridView1.Rows.Count - 1
-                danePrzedRozniocowaniem.Add(DataGridView1.Rows(i).Cells(0).Value)
+                danePrzedRoznicowaniem.Add(DataGridView1.Rows(i).Cells(0).Value)
 
 
             Next
@@ -1862,7 +1862,7 @@ Public Class Form1_Autoreg
         'zapis pierwszych puktów które nie podlegają przekształceniu
         For i As Integer = 0 To poziomRoznicowania - 1
             DataGridView1.Rows.Add()
-            DataGridView1.Rows(i).Cells(0).Value = danePrzedRozniocowaniem(i)
+            DataGridView1.Rows(i).Cells(0).Value = danePrzedRoznicowaniem(i)
 
 
         Next
@@ -1876,10 +1876,10 @@ Public Class Form1_Autoreg
             For j As Integer = 0 To poziomRoznicowania - 1
 
                 If j = 0 Then
-                    suma = danePrzedRozniocowaniem(i - j) - danePrzedRozniocowaniem(i - 1 - j)
+                    suma = danePrzedRoznicowaniem(i - j) - danePrzedRoznicowaniem(i - 1 - j)
 
                 Else
-                    suma -= (danePrzedRozniocowaniem(i - j) - danePrzedRozniocowaniem(i - 1 - j))
+                    suma -= (danePrzedRoznicowaniem(i - j) - danePrzedRoznicowaniem(i - 1 - j))
                 End If
 
             Next
@@ -1905,7 +1905,7 @@ Public Class Form1_Autoreg
         If danePoczatkowe = False Then
 
             For i As Integer = 0 To DataGridView1.Rows.Count - 1
-                danePrzedRozniocowaniem.Add(DataGridView1.Rows(i).Cells(0).Value)
+                danePrzedRoznicowaniem.Add(DataGridView1.Rows(i).Cells(0).Value)
 
 
             Next
@@ -1921,7 +1921,7 @@ Public Class Form1_Autoreg
         'zapis pierwszych puktów które nie podlegają przekształceniu
         For i As Integer = 0 To Przyrostylogarytmow - 1
             DataGridView1.Rows.Add()
-            DataGridView1.Rows(i).Cells(0).Value = danePrzedRozniocowaniem(i)
+            DataGridView1.Rows(i).Cells(0).Value = danePrzedRoznicowaniem(i)
 
 
         Next
@@ -1935,10 +1935,10 @@ Public Class Form1_Autoreg
                 If j = 0 Then
                     ' Log of the ratio to the previous value. Example: 100 to 110 gives ln(1.1) ≈
                     ' 0.0953. A zero ratio gives -Infinity and a negative one NaN.
-                    suma = Math.Log(danePrzedRozniocowaniem(i - j) / danePrzedRozniocowaniem(i - 1 - j))
+                    suma = Math.Log(danePrzedRoznicowaniem(i - j) / danePrzedRoznicowaniem(i - 1 - j))
 
                 Else
-                    suma -= Math.Log(danePrzedRozniocowaniem(i - j) / danePrzedRozniocowaniem(i - 1 - j))
+                    suma -= Math.Log(danePrzedRoznicowaniem(i - j) / danePrzedRoznicowaniem(i - 1 - j))
                 End If
 
             Next
@@ -1960,7 +1960,7 @@ Public Class Form1_Autoreg
         If danePoczatkowe = False Then
 
             For i As Integer = 0 To DataGridView1.Rows.Count - 1
-                danePrzedRozniocowaniem.Add(DataGridView1.Rows(i).Cells(0).Value)
+                danePrzedRoznicowaniem.Add(DataGridView1.Rows(i).Cells(0).Value)
 
 
             Next
@@ -1974,7 +1974,7 @@ Public Class Form1_Autoreg
         'zapis pierwszych puktów które nie podlegają przekształceniu
         For i As Integer = 0 To Przyrostywzgledny - 1
             DataGridView1.Rows.Add()
-            DataGridView1.Rows(i).Cells(0).Value = danePrzedRozniocowaniem(i)
+            DataGridView1.Rows(i).Cells(0).Value = danePrzedRoznicowaniem(i)
 
 
         Next
@@ -1988,10 +1988,10 @@ Public Class Form1_Autoreg
                 If j = 0 Then
                     ' Change relative to the previous value. Example: 100 to 110 gives 0.1. A zero
                     ' previous value gives Infinity or NaN.
-                    suma = ((danePrzedRozniocowaniem(i - j) - danePrzedRozniocowaniem(i - 1 - j)) / danePrzedRozniocowaniem(i - 1 - j))
+                    suma = ((danePrzedRoznicowaniem(i - j) - danePrzedRoznicowaniem(i - 1 - j)) / danePrzedRoznicowaniem(i - 1 - j))
 
                 Else
-                    suma -= ((danePrzedRozniocowaniem(i - j) - danePrzedRozniocowaniem(i - 1 - j)) / danePrzedRozniocowaniem(i - 1 - j))
+                    suma -= ((danePrzedRoznicowaniem(i - j) - danePrzedRoznicowaniem(i - 1 - j)) / danePrzedRoznicowaniem(i - 1 - j))
                 End If
 
             Next
@@ -2013,7 +2013,7 @@ Public Class Form1_Autoreg
 
 
     Private Sub Form1_Autoreg_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
-        Form1.ruznicowany = False
+        Form1.roznicowany = False
         Me.Enabled = False
         Form4_Autoreg.Show()
 
@@ -2059,7 +2059,7 @@ Public Class Form1_Autoreg
             TrackBar1.Value = TrackBar1.Maximum - DataGridView2.Rows.Count - 5
             CheckBox4.Checked = False
 
-            Me.Label5.Text = "X1: " & ((dane.Count + liczbaporgnoz) - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & ((dane.Count + liczbaporgnoz) - 1 - TrackBar2.Value).ToString
+            Me.Label5.Text = "X1: " & ((dane.Count + liczbaprognoz) - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & ((dane.Count + liczbaprognoz) - 1 - TrackBar2.Value).ToString
 
         End If
 
@@ -2067,11 +2067,11 @@ Public Class Form1_Autoreg
     End Sub
 
     Private Sub TrackBar1_Scroll(sender As System.Object, e As System.EventArgs) Handles TrackBar1.Scroll
-        Me.Label5.Text = "X1: " & ((dane.Count + liczbaporgnoz) - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & ((dane.Count + liczbaporgnoz) - 1 - TrackBar2.Value).ToString
+        Me.Label5.Text = "X1: " & ((dane.Count + liczbaprognoz) - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & ((dane.Count + liczbaprognoz) - 1 - TrackBar2.Value).ToString
     End Sub
 
     Private Sub TrackBar2_Scroll(sender As System.Object, e As System.EventArgs) Handles TrackBar2.Scroll
-        Me.Label5.Text = "X1: " & ((dane.Count + liczbaporgnoz) - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & ((dane.Count + liczbaporgnoz) - 1 - TrackBar2.Value).ToString
+        Me.Label5.Text = "X1: " & ((dane.Count + liczbaprognoz) - 1 - TrackBar1.Value).ToString & vbCrLf & "X2: " & ((dane.Count + liczbaprognoz) - 1 - TrackBar2.Value).ToString
     End Sub
 
 

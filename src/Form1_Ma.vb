@@ -5,7 +5,7 @@ Public Class Form1_Ma
     Dim pozycja As Boolean = True
     Public rzadregresji As Integer = 0
     Dim filename As String
-    Public liczbaporgnoz As Integer = 1
+    Public liczbaprognoz As Integer = 1
     Dim prognozyOstateczne As New List(Of Double)
     Dim prognozyOstateczne_doroznicowania As New List(Of Double)
     Dim records As New List(Of List(Of Double))
@@ -18,7 +18,7 @@ Public Class Form1_Ma
     Dim daneZMT4 As Boolean = False
     Dim ListaDat As New List(Of String)
     Dim poziomRoznicowania As Integer = 0
-    Dim danePrzedRozniocowaniem As New List(Of Double)
+    Dim danePrzedRoznicowaniem As New List(Of Double)
 
     Dim b1 As Double = 0.0
     Dim b0 As Double = 0.0
@@ -108,7 +108,7 @@ Public Class Form1_Ma
         Dim odpowiedz As String = InputBox("Wprowadź wartość regresji", "user imput")
         If CastAsNumber(odpowiedz) = False OrElse odpowiedz < 1 Then Exit Sub
         rzadregresji = odpowiedz
-        Form1.radregresjaMA = rzadregresji
+        Form1.rzadregresjiMA = rzadregresji
         Form1.Label4.Text = rzadregresji
         prog.Clear()
         Label1.Text = "Autoregresja poziomu: " & rzadregresji.ToString
@@ -183,7 +183,7 @@ Public Class Form1_Ma
             Form1.NumericUpDown1.Enabled = True
             Form1.Button3.Enabled = True
             Form1.Button4.Enabled = True
-            Form1.prognozu_Ma.Clear()
+            Form1.prognozy_Ma.Clear()
             ' The grid now gets the totals row: the next fit starts again from Start.
             Button4.Enabled = False
 
@@ -364,7 +364,7 @@ Public Class Form1_Ma
                     DataGridView1.Rows(rzadregresji + i).Cells(DataGridView1.ColumnCount - 2).Value = sum_abc
                     DataGridView1.Rows(rzadregresji + i).Cells(DataGridView1.ColumnCount - 2).Style.BackColor = Color.LightBlue
                     prognoza = prognoza + sum_abc
-                    Form1.prognozu_Ma.Add(sum_abc)
+                    Form1.prognozy_Ma.Add(sum_abc)
                 Next
 
                 DataGridView1.Rows(licz).Cells(DataGridView1.ColumnCount - 2).Value = prognoza
@@ -404,13 +404,13 @@ Public Class Form1_Ma
                         DataGridView2.Columns(1).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                     End If
                     DataGridView2.Rows.Clear()
-                    liczbaporgnoz = Convert.ToInt32(NumericUpDown1.Value)
+                    liczbaprognoz = Convert.ToInt32(NumericUpDown1.Value)
                     ' Each forecast is the b-weighted sum of the last r values in
                     ' prognozyOstateczne and is then appended, so from the second step on it uses
                     ' earlier forecasts. Example r = 2, b = (0.5, 0.2), y4 = 1, y3 = 2: first
                     ' 0.5·1 + 0.2·2 = 0.9, next 0.5·0.9 + 0.2·1 = 0.65. Rows are numbered licz + i
                     ' with licz = N.
-                    For i = 1 To liczbaporgnoz
+                    For i = 1 To liczbaprognoz
                         DataGridView2.Rows.Add()
                         DataGridView2.Rows(i - 1).Cells(0).Value = licz + i
                         Dim prognoza_po_obliczeniu As Double = 0
@@ -431,8 +431,8 @@ Public Class Form1_Ma
                         DataGridView2.Columns(1).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                     End If
                     DataGridView2.Rows.Clear()
-                    liczbaporgnoz = Convert.ToInt32(NumericUpDown1.Value)
-                    For i = 1 To liczbaporgnoz
+                    liczbaprognoz = Convert.ToInt32(NumericUpDown1.Value)
+                    For i = 1 To liczbaprognoz
                         DataGridView2.Rows.Add()
                         DataGridView2.Rows(i - 1).Cells(0).Value = licz + i
                         Dim prognoza_po_obliczeniu_one_do_roznicowania As Double = KotwicaPoziomu(prognozyOstateczne_doroznicowania, poziomRoznicowania)
@@ -476,7 +476,7 @@ Public Class Form1_Ma
                 DataGridView1.Rows(licz).Cells(DataGridView1.ColumnCount - 1).Style.BackColor = Color.Coral
 
                 ' Must follow the filling of DataGridView2, because the chart reads its first
-                ' liczbaporgnoz forecast rows.
+                ' liczbaprognoz forecast rows.
                 tworz_wykres(0, 0)
 
                 ListView1.Columns(0).Width = 200
@@ -618,8 +618,8 @@ Public Class Form1_Ma
         Next
 
         If poziomRoznicowania > 0 Then
-            For i = 0 To danePrzedRozniocowaniem.Count - 1
-                prognozyOstateczne_doroznicowania.Add(danePrzedRozniocowaniem(i))
+            For i = 0 To danePrzedRoznicowaniem.Count - 1
+                prognozyOstateczne_doroznicowania.Add(danePrzedRoznicowaniem(i))
             Next
         End If
 
@@ -632,8 +632,8 @@ Public Class Form1_Ma
             End If
         Next
 
-        TrackBar1.Maximum = dane.Count + liczbaporgnoz - 3
-        TrackBar2.Maximum = dane.Count + liczbaporgnoz - 3
+        TrackBar1.Maximum = dane.Count + liczbaprognoz - 3
+        TrackBar2.Maximum = dane.Count + liczbaprognoz - 3
 
     End Sub
 
@@ -716,7 +716,7 @@ Public Class Form1_Ma
                 Wykres2.Series(1).Points.AddXY(i, DataGridView1.Item(DataGridView1.ColumnCount - 4, i).Value)
 
             Next
-            For i = 0 To liczbaporgnoz - 1
+            For i = 0 To liczbaprognoz - 1
                 Wykres2.Series(1).Points.AddXY(DataGridView2.Rows(i).Cells(0).Value, DataGridView2.Rows(i).Cells(1).Value)
             Next
         Else
@@ -915,7 +915,7 @@ Public Class Form1_Ma
         DataGridView1.AllowUserToAddRows = True
         pozycja = True
         rzadregresji = 0
-        liczbaporgnoz = 1
+        liczbaprognoz = 1
         prognozyOstateczne.Clear()
         records.Clear()
         rec = True
@@ -1016,8 +1016,8 @@ Public Class Form1_Ma
 
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         ' Blocks the forecast tree when (r + 2)·(forecasts + 1) reaches 65535.
-        If ((((rzadregresji + 2) * (liczbaporgnoz + 1))) >= 65535) Then
-            MsgBox("Niestety ale liczba prognoz i liczba prognoz generują większą niż dopuszczalną liczbę komórek którą można wyświetlić w DatagridView, wybierz mniejszy rząd regresji lub mniejszą ilość prognoz. Aktualny stan wypełnienia komurek to: " + (((2 * liczbaporgnoz) + 1 + (rzadregresji * liczbaporgnoz)) + 1).ToString)
+        If ((((rzadregresji + 2) * (liczbaprognoz + 1))) >= 65535) Then
+            MsgBox("Niestety ale liczba prognoz i liczba prognoz generują większą niż dopuszczalną liczbę komórek którą można wyświetlić w DatagridView, wybierz mniejszy rząd regresji lub mniejszą ilość prognoz. Aktualny stan wypełnienia komurek to: " + (((2 * liczbaprognoz) + 1 + (rzadregresji * liczbaprognoz)) + 1).ToString)
         Else
             Form2_Ma.Show()
         End If
@@ -1049,14 +1049,14 @@ Public Class Form1_Ma
 
                 For i = 0 To DataGridView1.Rows.Count - 2
                     prognozyOstateczne.Add(DataGridView1.Rows(i).Cells(0).Value)
-                    prognozyOstateczne_doroznicowania.Add(danePrzedRozniocowaniem(i))
+                    prognozyOstateczne_doroznicowania.Add(danePrzedRoznicowaniem(i))
                 Next
 
                 DataGridView2.Rows.Clear()
 
-                liczbaporgnoz = Convert.ToInt32(NumericUpDown1.Value)
+                liczbaprognoz = Convert.ToInt32(NumericUpDown1.Value)
 
-                For i = 1 To liczbaporgnoz
+                For i = 1 To liczbaprognoz
                     DataGridView2.Rows.Add()
                     DataGridView2.Rows(i - 1).Cells(0).Value = liczbawierszowwdatagrid + i
 
@@ -1084,9 +1084,9 @@ Public Class Form1_Ma
 
                 DataGridView2.Rows.Clear()
 
-                liczbaporgnoz = Convert.ToInt32(NumericUpDown1.Value)
+                liczbaprognoz = Convert.ToInt32(NumericUpDown1.Value)
 
-                For i = 1 To liczbaporgnoz
+                For i = 1 To liczbaprognoz
                     DataGridView2.Rows.Add()
                     DataGridView2.Rows(i - 1).Cells(0).Value = liczbawierszowwdatagrid + i
 
@@ -1106,7 +1106,7 @@ Public Class Form1_Ma
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
-        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaporgnoz - 2 Then
+        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaprognoz - 2 Then
             If TrackBar1.Value <> TrackBar1.Maximum Then
                 TrackBar1.Value += 1
             End If
@@ -1114,7 +1114,7 @@ Public Class Form1_Ma
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaporgnoz - 2 Then
+        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaprognoz - 2 Then
             If TrackBar1.Value <> 0 Then
                 TrackBar1.Value -= 1
             End If
@@ -1126,7 +1126,7 @@ Public Class Form1_Ma
     ''' end and Button6 on the right decreases it.
     ''' </summary>
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaporgnoz - 2 Then
+        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaprognoz - 2 Then
             If TrackBar2.Value <> 0 Then
                 TrackBar2.Value -= 1
             End If
@@ -1134,7 +1134,7 @@ Public Class Form1_Ma
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaporgnoz - 2 Then
+        If TrackBar1.Value + TrackBar2.Value < dane.Count + liczbaprognoz - 2 Then
             If TrackBar2.Value <> TrackBar2.Maximum Then
                 TrackBar2.Value += 1
             End If
@@ -1160,8 +1160,8 @@ Public Class Form1_Ma
     End Sub
 
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
-        TrackBar1.Maximum = dane.Count + liczbaporgnoz - 3
-        TrackBar2.Maximum = dane.Count + liczbaporgnoz - 3
+        TrackBar1.Maximum = dane.Count + liczbaprognoz - 3
+        TrackBar2.Maximum = dane.Count + liczbaprognoz - 3
         ' Setting Value to 0 may already redraw through ValueChanged; the explicit call covers the
         ' case where both were already 0.
         TrackBar1.Value = 0
@@ -1207,10 +1207,10 @@ Public Class Form1_Ma
         ' Original values are stored only at level 0, so every level is rebuilt from the original
         ' series.
         If poziomRoznicowania = 0 Then
-            danePrzedRozniocowaniem.Clear()
+            danePrzedRoznicowaniem.Clear()
 
             For i = 0 To DataGridView1.Rows.Count - 1
-                danePrzedRozniocowaniem.Add(DataGridView1.Rows(i).Cells(0).Value)
+                danePrzedRoznicowaniem.Add(DataGridView1.Rows(i).Cells(0).Value)
             Next
 
         End If
@@ -1222,19 +1222,19 @@ Public Class Form1_Ma
         ' 3, 2, 4; level 2 on 3, 5, 9, 10 gives 3, 5, 2, −3.
         For i = 0 To poziomRoznicowania - 1
             DataGridView1.Rows.Add()
-            DataGridView1.Rows(i).Cells(0).Value = danePrzedRozniocowaniem(i)
+            DataGridView1.Rows(i).Cells(0).Value = danePrzedRoznicowaniem(i)
         Next
 
-        ' dane still has the original length here, equal to danePrzedRozniocowaniem's count.
+        ' dane still has the original length here, equal to danePrzedRoznicowaniem's count.
         For i = poziomRoznicowania To dane.Count - 1
             DataGridView1.Rows.Add()
             Dim roznik As Double = 0
 
             For j = 0 To poziomRoznicowania - 1
                 If j = 0 Then
-                    roznik = danePrzedRozniocowaniem(i - j) - danePrzedRozniocowaniem(i - 1 - j)
+                    roznik = danePrzedRoznicowaniem(i - j) - danePrzedRoznicowaniem(i - 1 - j)
                 Else
-                    roznik = roznik - (danePrzedRozniocowaniem(i - j) - danePrzedRozniocowaniem(i - 1 - j))
+                    roznik = roznik - (danePrzedRoznicowaniem(i - j) - danePrzedRoznicowaniem(i - 1 - j))
                 End If
             Next
             DataGridView1.Rows(i).Cells(0).Value = roznik

@@ -44,7 +44,7 @@ Public Class Form2_Autoreg
             ' Forecast = a0 + sum of aj*y(t-j), read from the end of the list. Appending each
             ' result feeds it into the next step. With a = 1, 0.5, 0.2 and history ending 4, 6: 1
             ' + 3 + 0.8 = 4.8.
-            For i = 1 To Form1_Autoreg.liczbaporgnoz
+            For i = 1 To Form1_Autoreg.liczbaprognoz
                 DataGridView1.Rows.Add()
                 Dim wartosc As Double
                 Me.DataGridView1.Rows(i).Cells(0).Value = kontroler + i
@@ -96,13 +96,13 @@ Public Class Form2_Autoreg
             maxY = prognozyOstateczne(prognozyOstateczne.Count - 1) ' wybor min i max
 
             ' Axis limits cover only the forecasts appended in Load, not the history.
-            For j = prognozyOstateczne.Count - 1 To prognozyOstateczne.Count - Form1_Autoreg.liczbaporgnoz Step -1
+            For j = prognozyOstateczne.Count - 1 To prognozyOstateczne.Count - Form1_Autoreg.liczbaprognoz Step -1
                 If (prognozyOstateczne(j) < minY) Then
                     minY = prognozyOstateczne(j)
                 End If
             Next
 
-            For j = prognozyOstateczne.Count - 1 To prognozyOstateczne.Count - Form1_Autoreg.liczbaporgnoz Step -1
+            For j = prognozyOstateczne.Count - 1 To prognozyOstateczne.Count - Form1_Autoreg.liczbaprognoz Step -1
                 If (prognozyOstateczne(j) > maxY) Then
                     maxY = prognozyOstateczne(j)
                 End If
@@ -112,7 +112,7 @@ Public Class Form2_Autoreg
             Wykres2.ChartAreas(0).AxisY.Minimum = minY
             Wykres2.ChartAreas(0).AxisY.Maximum = maxY
 
-            If Form1_Autoreg.liczbaporgnoz <= 20 Then
+            If Form1_Autoreg.liczbaprognoz <= 20 Then
                 Wykres2.Series(0).IsValueShownAsLabel = True
                 Wykres2.Series(0).LabelFormat = "N5"
                 Wykres2.Series(0).MarkerStyle = DataVisualization.Charting.MarkerStyle.Square

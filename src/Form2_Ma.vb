@@ -40,7 +40,7 @@ Public Class Form2_Ma
                 DataGridView1.Rows(0).Cells(i).Style.BackColor = Color.YellowGreen
             Next
 
-            For i As Integer = 1 To Form1_Ma.liczbaporgnoz
+            For i As Integer = 1 To Form1_Ma.liczbaprognoz
 
                 DataGridView1.Rows.Add()
                 ' Step numbers continue after the history, so the first forecast is kontroler + 1.
@@ -110,14 +110,14 @@ Public Class Form2_Ma
         max = prognozyOstateczne(prognozyOstateczne.Count - 1)
 
         ' The Y axis is scaled to the forecast values only, not the history.
-        For i As Integer = prognozyOstateczne.Count - 1 To prognozyOstateczne.Count - Form1_Ma.liczbaporgnoz Step -1
+        For i As Integer = prognozyOstateczne.Count - 1 To prognozyOstateczne.Count - Form1_Ma.liczbaprognoz Step -1
 
             If prognozyOstateczne(i) < min Then
                 min = prognozyOstateczne(i)
             End If
 
         Next
-        For i As Integer = prognozyOstateczne.Count - 1 To prognozyOstateczne.Count - Form1_Ma.liczbaporgnoz Step -1
+        For i As Integer = prognozyOstateczne.Count - 1 To prognozyOstateczne.Count - Form1_Ma.liczbaprognoz Step -1
 
             If prognozyOstateczne(i) > max Then
                 max = prognozyOstateczne(i)
@@ -128,7 +128,7 @@ Public Class Form2_Ma
         Wykres2.ChartAreas(0).AxisY.Minimum = min
         Wykres2.ChartAreas(0).AxisY.Maximum = max
 
-        If Form1_Ma.liczbaporgnoz <= 20 Then
+        If Form1_Ma.liczbaprognoz <= 20 Then
             Wykres2.Series(0).IsValueShownAsLabel = True
             Wykres2.Series(0).LabelFormat = "N5"
             Wykres2.Series(0).MarkerStyle = MarkerStyle.Square

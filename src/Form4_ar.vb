@@ -34,7 +34,7 @@ Public Class Form4_ar
                 ' This needs at least six values before the transformation. Afterwards the last
                 ' six originals are held oldest first, at indexes 0 to 5.
                 For i As Integer = 5 To 0 Step -1
-                    danerzeczywiste.Add(Form1_Autoreg.danePrzedRozniocowaniem.Item(Form1_Autoreg.danePrzedRozniocowaniem.Count - 1 - i))
+                    danerzeczywiste.Add(Form1_Autoreg.danePrzedRoznicowaniem.Item(Form1_Autoreg.danePrzedRoznicowaniem.Count - 1 - i))
                 Next
 
                 If Form1_Autoreg.poziomRoznicowania = 1 Then

@@ -146,7 +146,7 @@ Public Class ARTests
                     Assert.Equal({"a0=10", "a1=1", "a2=-1"}, WartosciKolumny(drzewo, 1).Take(1).Concat(WartosciKolumny(drzewo, 2).Take(1)).Concat(WartosciKolumny(drzewo, 3).Take(1)).Select(Function(x) CStr(x).Substring(0, 3) + Math.Round(CDbl(CStr(x).Substring(3)), 6).ToString()))
                     Assert.Equal(WartosciKolumny(okno.DataGridView2, 1), WartosciKolumny(drzewo, 1, 1))
                     Assert.Equal({13.0, 11.5}, {drzewo.Rows(2).Cells(2).Value, drzewo.Rows(2).Cells(3).Value}.Select(Function(x) Math.Round(CDbl(x), 9)))
-                    okno.liczbaporgnoz = 13106
+                    okno.liczbaprognoz = 13106
                     My.Forms.Form2_Autoreg.Close()
                     Kliknij(okno, "Button10")
                     Assert.StartsWith("Niestety", Komunikaty.Last())
