@@ -15,21 +15,21 @@ Public Class Form4_ar
     Private Sub Form4_ar_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "Wykres prognozy " & tekst
 
-        Dim _odpowiedz9 As DialogResult
+        Dim odpowiedz As DialogResult
 
 
         Dim listagr As List(Of Double) = New List(Of Double)
         ' The list is emptied first so that loading the form again does not append the forecasts a
         ' second time.
         Me.prognozy.Clear()
-        For i As Integer = 0 To Test_ar.prognListaaa.Count - 1
-            Me.prognozy.Add(Test_ar.prognListaaa.Item(i))
+        For i As Integer = 0 To Test_ar.prognozyKoncowe.Count - 1
+            Me.prognozy.Add(Test_ar.prognozyKoncowe.Item(i))
         Next
 
         ' This runs only when the three transformation flags sum to exactly 1.
         If (Form1_Autoreg.poziomRoznicowania + Form1_Autoreg.Przyrostylogarytmow + Form1_Autoreg.Przyrostywzgledny) = 1 Then
-            _odpowiedz9 = MessageBox.Show("Wykryto użycie 'różnicowania/przy.logarytmów/przy.względnego' jeśli chcesz, wykres może pokazać analizę danych oryginalnych?", "Uwaga!", MessageBoxButtons.YesNo)
-            If (_odpowiedz9 = DialogResult.Yes) Then
+            odpowiedz = MessageBox.Show("Wykryto użycie 'różnicowania/przy.logarytmów/przy.względnego' jeśli chcesz, wykres może pokazać analizę danych oryginalnych?", "Uwaga!", MessageBoxButtons.YesNo)
+            If (odpowiedz = DialogResult.Yes) Then
 
                 ' This needs at least six values before the transformation. Afterwards the last
                 ' six originals are held oldest first, at indexes 0 to 5.
@@ -168,35 +168,35 @@ Public Class Form4_ar
             Me.Wykres2.Series.Item(2).Points.AddXY(i, Me.dane(i))
         Next
 
-        Dim countaaa As Integer = 0
+        Dim nrPrognozy As Integer = 0
 
         For i As Integer = 0 To listagr.Count - 1 Step 1
             If Not (i < Me.dane.Count) Then
                 ' Item 3 of listaerrorbar(k) is the half-width, given as centre, upper and lower.
                 ' Each forecast needs its own entry with at least four items.
-                Me.Wykres2.Series.Item(0).Points.AddXY(i, listagr.Item(i), listagr.Item(i) + listaerrorbar(countaaa).Item(3), listagr.Item(i) - listaerrorbar(countaaa).Item(3))
-                countaaa = countaaa + 1
+                Me.Wykres2.Series.Item(0).Points.AddXY(i, listagr.Item(i), listagr.Item(i) + listaerrorbar(nrPrognozy).Item(3), listagr.Item(i) - listaerrorbar(nrPrognozy).Item(3))
+                nrPrognozy = nrPrognozy + 1
             End If
         Next
-        countaaa = 0
+        nrPrognozy = 0
         For i As Integer = 0 To listagr.Count - 1 Step 1
             If (i < Me.dane.Count) Then
                 Me.Wykres2.Series.Item(5).Points.AddXY(i, listagr.Item(i))
 
             Else
-                Me.Wykres2.Series.Item(5).Points.AddXY(i, listagr.Item(i) + listaerrorbar(countaaa).Item(0))
+                Me.Wykres2.Series.Item(5).Points.AddXY(i, listagr.Item(i) + listaerrorbar(nrPrognozy).Item(0))
 
-                countaaa = countaaa + 1
+                nrPrognozy = nrPrognozy + 1
             End If
         Next
 
-        countaaa = 0
+        nrPrognozy = 0
         For i As Integer = 0 To listagr.Count - 1 Step 1
             If Not (i < Me.dane.Count) Then
-                Me.Wykres2.Series.Item(3).Points.AddXY(i, listagr.Item(i) + listaerrorbar(countaaa).Item(1))
-                Me.Wykres2.Series.Item(4).Points.AddXY(i, listagr.Item(i) + listaerrorbar(countaaa).Item(2))
+                Me.Wykres2.Series.Item(3).Points.AddXY(i, listagr.Item(i) + listaerrorbar(nrPrognozy).Item(1))
+                Me.Wykres2.Series.Item(4).Points.AddXY(i, listagr.Item(i) + listaerrorbar(nrPrognozy).Item(2))
 
-                countaaa = countaaa + 1
+                nrPrognozy = nrPrognozy + 1
 
             End If
 

@@ -17,7 +17,7 @@ Public Class Test_ar
     Dim mape As Double
     Dim startTime As DateTime = Nothing
     Dim listaBledow As New List(Of List(Of Double))
-    Public prognListaaa As New List(Of Double)
+    Public prognozyKoncowe As New List(Of Double)
     ''' <summary>
     ''' Pivots below this magnitude are treated as zero by ludist and lusolve.
     ''' </summary>
@@ -487,7 +487,7 @@ Public Class Test_ar
                     prognozyOstateczne.Add(dane_przededycja(i))
                 Next
 
-                prognListaaa.Clear()
+                prognozyKoncowe.Clear()
 
                 For ii = 0 To iloscprognoz - 1
                     DataGridView1.Invoke(New InvokeDelegate(Sub() DataGridView1.Rows.Add()))
@@ -507,7 +507,7 @@ Public Class Test_ar
                     DataGridView1.Invoke(New InvokeDelegate(Sub() DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(2).Style.BackColor = Color.YellowGreen))
 
                     prognozyOstateczne.Add(prognozy1)
-                    prognListaaa.Add(prognozy1)
+                    prognozyKoncowe.Add(prognozy1)
                 Next
 
             End If
@@ -616,7 +616,7 @@ Public Class Test_ar
         Dim mae As Double = 0
         Dim mpe As Double = 0
         Dim mape1 As Double = 0
-        Dim mse As Double = 0
+        Dim maxBlad As Double = 0
 
         If DataGridView1.Rows.Count > 0 Then
             For j = 0 To DataGridView1.Rows.Count - 1
@@ -635,34 +635,34 @@ Public Class Test_ar
 
         For i = 0 To dane_pozabierane.Count - 1
             Dim me1 As Double = 0.0
-            Dim sume As Double = 0.0
-            Dim p As Double
+            Dim maeSesji As Double = 0.0
+            Dim minBlad As Double
 
             For j = 0 To dane_pozabierane(i).Count - 1
                 me1 = me1 + dane_pozabierane(i)(j) - prognozy1(i)(j)
-                sume = sume + Math.Abs(dane_pozabierane(i)(j) - prognozy1(i)(j))
+                maeSesji = maeSesji + Math.Abs(dane_pozabierane(i)(j) - prognozy1(i)(j))
                 If j = 0 Then
-                    p = dane_pozabierane(i)(j) - prognozy1(i)(j)
-                    mse = dane_pozabierane(i)(j) - prognozy1(i)(j)
+                    minBlad = dane_pozabierane(i)(j) - prognozy1(i)(j)
+                    maxBlad = dane_pozabierane(i)(j) - prognozy1(i)(j)
                 Else
-                    If Math.Abs(dane_pozabierane(i)(j) - prognozy1(i)(j)) > Math.Abs(mse) Then
-                        mse = dane_pozabierane(i)(j) - prognozy1(i)(j)
+                    If Math.Abs(dane_pozabierane(i)(j) - prognozy1(i)(j)) > Math.Abs(maxBlad) Then
+                        maxBlad = dane_pozabierane(i)(j) - prognozy1(i)(j)
                     End If
                     'Poszukiwanie najmniejszego absolutnego bledu lokalnego
-                    If Math.Abs(dane_pozabierane(i)(j) - prognozy1(i)(j)) < Math.Abs(p) Then
-                        p = dane_pozabierane(i)(j) - prognozy1(i)(j)
+                    If Math.Abs(dane_pozabierane(i)(j) - prognozy1(i)(j)) < Math.Abs(minBlad) Then
+                        minBlad = dane_pozabierane(i)(j) - prognozy1(i)(j)
                     End If
                 End If
             Next
             me1 = me1 / dane_pozabierane(i).Count
-            sume = sume / dane_pozabierane(i).Count
+            maeSesji = maeSesji / dane_pozabierane(i).Count
             DataGridView3.Rows.Add()
             ' Sessions are numbered from 1, in time order.
             DataGridView3.Rows(i).Cells(0).Value = i + 1
             DataGridView3.Rows(i).Cells(1).Value = me1
-            DataGridView3.Rows(i).Cells(2).Value = mse
-            DataGridView3.Rows(i).Cells(3).Value = p
-            DataGridView3.Rows(i).Cells(4).Value = sume
+            DataGridView3.Rows(i).Cells(2).Value = maxBlad
+            DataGridView3.Rows(i).Cells(3).Value = minBlad
+            DataGridView3.Rows(i).Cells(4).Value = maeSesji
         Next
 
         Dim listaMae As New List(Of List(Of Double))
@@ -786,7 +786,7 @@ Public Class Test_ar
         Next
 
         test_ar_pobierz.MAPE = mape
-        test_ar_pobierz.progGen = prognListaaa
+        test_ar_pobierz.progGen = prognozyKoncowe
         test_ar_pobierz.bladOgolny = DataGridView2.Rows(0).Cells(3).Value
 
         test_ar_pobierz.Show()
@@ -830,7 +830,7 @@ Public Class Test_ar
                 Dim sumaE As Double = 0
                 Dim err As Double = 0
                 Dim MAE As Double = 0
-                Dim MSE As Double
+                Dim maxBlad As Double
 
                 ' Each order rebuilds the split from dane and always uses the jump layout,
                 ' whatever radio button is set.
@@ -1020,10 +1020,10 @@ Public Class Test_ar
                                 ' The maximum is reset at the first session's first step, so the
                                 ' value written is the largest absolute error over all sessions.
                                 If k = 0 AndAlso ii = 0 Then
-                                    MSE = Math.Abs(dane_pozabierane(k)(ii) - prognozy1)
+                                    maxBlad = Math.Abs(dane_pozabierane(k)(ii) - prognozy1)
                                 Else
-                                    If Math.Abs(dane_pozabierane(k)(ii) - prognozy1) > MSE Then
-                                        MSE = Math.Abs(dane_pozabierane(k)(ii) - prognozy1)
+                                    If Math.Abs(dane_pozabierane(k)(ii) - prognozy1) > maxBlad Then
+                                        maxBlad = Math.Abs(dane_pozabierane(k)(ii) - prognozy1)
                                     End If
                                 End If
 
@@ -1060,13 +1060,13 @@ Public Class Test_ar
                     sumaE /= iloscprognoz * ilosc_sesji
 
                     ' Control.Invoke blocks until the delegate has run on the UI thread. The
-                    ' lambdas therefore read r, err, sumaE and MSE before the loop moves on.
+                    ' lambdas therefore read r, err, sumaE and maxBlad before the loop moves on.
                     DataGridView5.Invoke(New InvokeDelegate(Sub() DataGridView5.Rows.Add()))
 
                     DataGridView5.Invoke(New InvokeDelegate(Sub() DataGridView5.Rows(DataGridView5.Rows.Count - 1).Cells(0).Value = r))
                     DataGridView5.Invoke(New InvokeDelegate(Sub() DataGridView5.Rows(DataGridView5.Rows.Count - 1).Cells(1).Value = err))
                     DataGridView5.Invoke(New InvokeDelegate(Sub() DataGridView5.Rows(DataGridView5.Rows.Count - 1).Cells(2).Value = sumaE))
-                    DataGridView5.Invoke(New InvokeDelegate(Sub() DataGridView5.Rows(DataGridView5.Rows.Count - 1).Cells(3).Value = MSE))
+                    DataGridView5.Invoke(New InvokeDelegate(Sub() DataGridView5.Rows(DataGridView5.Rows.Count - 1).Cells(3).Value = maxBlad))
                     DataGridView5.Invoke(New InvokeDelegate(Sub() DataGridView5.Rows(DataGridView5.Rows.Count - 1).Cells(4).Value = Math.Round(MAE, 15)))
 
 
@@ -1094,8 +1094,8 @@ Public Class Test_ar
 
     Private Sub Button3_Click_1(sender As Object, e As EventArgs) Handles Button3.Click
 
-        ' prognListaaa is filled only by a completed detailed test whose final fit was solved.
-        If prognListaaa.Count > 0 Then
+        ' prognozyKoncowe is filled only by a completed detailed test whose final fit was solved.
+        If prognozyKoncowe.Count > 0 Then
 
             If RadioButton2.Checked Then
                 If NumericUpDown2.Value < NumericUpDown1.Value Then
@@ -1107,7 +1107,7 @@ Public Class Test_ar
 
             End If
 
-            Dim kokot As New Form4_ar
+            Dim oknoWykresu As New Form4_ar
             Dim dane2 As New List(Of Double)
             ' Passes the last five data points, so dane must hold at least five values.
             For i = dane.Count - 5 To dane.Count - 1
@@ -1140,15 +1140,15 @@ Public Class Test_ar
 
             End If
 
-            kokot.tekst = tekst
+            oknoWykresu.tekst = tekst
 
-            kokot.listaerrorbar.Clear()
-            kokot.listaerrorbar = listaerrorbar
+            oknoWykresu.listaerrorbar.Clear()
+            oknoWykresu.listaerrorbar = listaerrorbar
 
-            kokot.dane.Clear()
-            kokot.dane = dane2
+            oknoWykresu.dane.Clear()
+            oknoWykresu.dane = dane2
 
-            kokot.Show()
+            oknoWykresu.Show()
 
         End If
 
@@ -1188,17 +1188,17 @@ Public Class Test_ar
             e.RowIndex >= 0 Then
             If Not IsDBNull(DataGridView4.Rows(e.RowIndex).Cells(0).Value) Then
 
-                Dim kokot2 As New bladPrognozyAR
+                Dim oknoBledow As New bladPrognozyAR
 
-                kokot2.listabledow.Clear()
+                oknoBledow.listabledow.Clear()
 
                 ' The window gets the list object itself. A later test clears listaBledow and adds
                 ' new lists, so an open window keeps the errors it was given.
-                kokot2.listabledow = listaBledow(e.RowIndex)
+                oknoBledow.listabledow = listaBledow(e.RowIndex)
 
-                kokot2.tekst = " " + (e.RowIndex + 1).ToString
+                oknoBledow.tekst = " " + (e.RowIndex + 1).ToString
 
-                kokot2.Show()
+                oknoBledow.Show()
 
             End If
 

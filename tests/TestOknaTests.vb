@@ -121,9 +121,9 @@ Public Class TestOknaTests
                     Dim serie = Application.OpenForms.OfType(Of Form4_ar)().Single().Wykres2.Series
                     Dim historia = okno.dane.Skip(15).ToList()
                     Assert.Equal(historia, serie(2).Points.Select(Function(p) p.YValues(0)))
-                    Assert.Equal(historia.Concat(okno.prognListaaa), serie(1).Points.Select(Function(p) p.YValues(0)))
+                    Assert.Equal(historia.Concat(okno.prognozyKoncowe), serie(1).Points.Select(Function(p) p.YValues(0)))
                     Dim mae = CDbl(okno.DataGridView4.Rows(1).Cells(4).Value)
-                    Assert.Equal({6.0, okno.prognListaaa(1), okno.prognListaaa(1) + mae}, {serie(0).Points(1).XValue, serie(0).Points(1).YValues(0), serie(0).Points(1).YValues(1)})
+                    Assert.Equal({6.0, okno.prognozyKoncowe(1), okno.prognozyKoncowe(1) + mae}, {serie(0).Points(1).XValue, serie(0).Points(1).YValues(0), serie(0).Points(1).YValues(1)})
                 End Sub)
     End Sub
 
@@ -138,7 +138,7 @@ Public Class TestOknaTests
                         Assert.Contains(Komunikaty, Function(k) k.StartsWith("Wykryto użycie"))
                         Dim wykres = Application.OpenForms.OfType(Of Form4_ar)().Single()
                         Assert.Equal(poziomy.Skip(15), wykres.dane, New Porownanie(9))
-                        Dim f = okno.prognListaaa(0)
+                        Dim f = okno.prognozyKoncowe(0)
                         Dim ostatni = poziomy.Last()
                         Dim oczekiwana = If(przycisk = "Button12", ostatni + f, If(przycisk = "Button15", ostatni * Math.Exp(f), ostatni * (1 + f)))
                         Assert.Equal(oczekiwana, wykres.prognozy(0), 9)
@@ -169,7 +169,7 @@ Public Class TestOknaTests
                     Testuj(okno, 3, 2, 2)
                     Kliknij(okno, "Button2")
                     Dim wyniki = My.Forms.test_ar_pobierz
-                    Assert.Equal(okno.prognListaaa.Cast(Of Object), WartosciKolumny(wyniki.DataGridView1, 1))
+                    Assert.Equal(okno.prognozyKoncowe.Cast(Of Object), WartosciKolumny(wyniki.DataGridView1, 1))
                     Assert.Equal(WartosciKolumny(okno.DataGridView4, 4), WartosciKolumny(wyniki.DataGridView1, 5))
                     Assert.Equal("MAPE: " & okno.DataGridView2.Rows(0).Cells(6).Value.ToString(), wyniki.Label1.Text)
                     Assert.Equal("Błąd ogólny: " & okno.DataGridView2.Rows(0).Cells(3).Value.ToString(), wyniki.Label2.Text)
