@@ -1654,7 +1654,7 @@ Public Class Form1_Autoreg
                 prognozyOstateczne_doroznicowania.Clear()
                 ' Rows.Count - 1 is n, the totals row excluded, so numbering continues from n+1 as
                 ' in Button4_Click.
-                Dim khu As Integer = DataGridView1.Rows.Count - 1
+                Dim liczbawierszowwdatagrid As Integer = DataGridView1.Rows.Count - 1
                 For i As Integer = 0 To DataGridView1.Rows.Count - 2
                     prognozyOstateczne.Add(DataGridView1.Rows(i).Cells(0).Value)
                     prognozyOstateczne_doroznicowania.Add(danePrzedRoznicowaniem.Item(i))
@@ -1664,7 +1664,7 @@ Public Class Form1_Autoreg
                 Me.liczbaprognoz = Convert.ToInt32(NumericUpDown1.Value)
                 For i As Integer = 1 To Me.liczbaprognoz
                     Me.DataGridView2.Rows.Add()
-                    Me.DataGridView2.Rows(i - 1).Cells(0).Value = (khu) + i
+                    Me.DataGridView2.Rows(i - 1).Cells(0).Value = (liczbawierszowwdatagrid) + i
 
                     Dim prog_roznicowanie As Double = KotwicaPoziomu(prognozyOstateczne_doroznicowania, poziomRoznicowania)
                     Dim prog As Double = MacierzOstateczna(0)
@@ -1685,7 +1685,7 @@ Public Class Form1_Autoreg
             Else
                 prognozyOstateczne.Clear()
 
-                Dim khu As Integer = DataGridView1.Rows.Count - 1
+                Dim liczbawierszowwdatagrid As Integer = DataGridView1.Rows.Count - 1
                 For i As Integer = 0 To DataGridView1.Rows.Count - 2
                     prognozyOstateczne.Add(DataGridView1.Rows(i).Cells(0).Value)
                 Next
@@ -1694,7 +1694,7 @@ Public Class Form1_Autoreg
                 Me.liczbaprognoz = Convert.ToInt32(NumericUpDown1.Value)
                 For i As Integer = 1 To Me.liczbaprognoz
                     Me.DataGridView2.Rows.Add()
-                    Me.DataGridView2.Rows(i - 1).Cells(0).Value = (khu) + i
+                    Me.DataGridView2.Rows(i - 1).Cells(0).Value = (liczbawierszowwdatagrid) + i
 
 
                     Dim prog As Double = MacierzOstateczna(0)

@@ -171,8 +171,8 @@ Public Class Form1_Ma
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         ' VB array bounds are inclusive, so these hold r + 1 rows and columns; only indexes 0..r−1
         ' are used.
-        Dim gD(rzadregresji, rzadregresji) As Double
-        Dim prD(rzadregresji) As Double
+        Dim macierzNormalna(rzadregresji, rzadregresji) As Double
+        Dim wyrazyWolne(rzadregresji) As Double
         MacierzOstateczna.Clear()
         Form1.macierzMA.Clear()
         ' With new-row editing on, the placeholder row is counted, so one row or fewer means
@@ -215,7 +215,7 @@ Public Class Form1_Ma
 
 
             For i = 1 To rzadregresji
-                Dim suma_yi_yi_i As Double = 0.0
+                Dim suma_yi_i As Double = 0.0
                 Dim regresja_elementy_yi As New List(Of Double)
                 records.Add(i, New List(Of Double))
                 For j = i To (DataGridView1.Rows.Count - 2)
@@ -237,12 +237,12 @@ Public Class Form1_Ma
                 ' Sums lag i over the same rows r..N−1 that enter the fit; regresja_elementy_yi(l)
                 ' is y_l.
                 For l = rzadregresji - i To (regresja_elementy_yi.Count - 1)
-                    suma_yi_yi_i = suma_yi_yi_i + regresja_elementy_yi(l)
+                    suma_yi_i = suma_yi_i + regresja_elementy_yi(l)
                 Next
 
                 If rec = True Then
 
-                    DataGridView1.Rows(licz).Cells(i).Value = suma_yi_yi_i
+                    DataGridView1.Rows(licz).Cells(i).Value = suma_yi_i
                     DataGridView1.Rows(licz).Cells(i).Style.BackColor = Color.Coral
                 End If
 
@@ -263,12 +263,12 @@ Public Class Form1_Ma
 
                 For jj = 1 To rzadregresji
 
-                    Dim dzielnik As Double = 0
+                    Dim suma_iloczynow As Double = 0
                     For i = 0 To (DataGridView1.Rows.Count - 2 - rzadregresji)
-                        dzielnik = dzielnik + records(j)(i) * records(jj)(i)
+                        suma_iloczynow = suma_iloczynow + records(j)(i) * records(jj)(i)
                     Next
 
-                    gD(jj - 1, j - 1) = dzielnik
+                    macierzNormalna(jj - 1, j - 1) = suma_iloczynow
                 Next
             Next
 
@@ -292,27 +292,27 @@ Public Class Form1_Ma
                     liczba_kol = liczba_kol + 1
                 Next
             End If
-            ' prD(i − 1) is the sum of y_t·y_(t−i) over rows r..N−1, the right side of the normal
-            ' equations.
+            ' wyrazyWolne(i − 1) is the sum of y_t·y_(t−i) over rows r..N−1, the right side of the
+            ' normal equations.
             Dim liczba As Integer = 1
             For i = 1 To rzadregresji
-                Dim dzielnik_H As Double = 0
+                Dim suma_iloczynow_y As Double = 0
 
 
                 For jj = rzadregresji To (DataGridView1.Rows.Count - 2)
-                    dzielnik_H = dzielnik_H + (DataGridView1.Rows(jj).Cells(0).Value * DataGridView1.Rows(jj - liczba).Cells(0).Value)
+                    suma_iloczynow_y = suma_iloczynow_y + (DataGridView1.Rows(jj).Cells(0).Value * DataGridView1.Rows(jj - liczba).Cells(0).Value)
                 Next
 
-                prD(liczba - 1) = dzielnik_H
+                wyrazyWolne(liczba - 1) = suma_iloczynow_y
                 liczba = liczba + 1
             Next
             Dim macierz(rzadregresji, rzadregresji) As Double
             Dim o As Integer
-            ' ludist overwrites gD with its LU factors, so gD no longer holds the cross-products
-            ' after this call.
-            If ludist(rzadregresji, gD) = 1 Then
+            ' ludist overwrites macierzNormalna with its LU factors, so macierzNormalna no longer holds
+            ' the cross-products after this call.
+            If ludist(rzadregresji, macierzNormalna) = 1 Then
                 ' Starting from the identity makes the column-by-column solve turn macierz into
-                ' the inverse of gD.
+                ' the inverse of macierzNormalna.
                 For I = 0 To rzadregresji
                     For J = 0 To rzadregresji
                         macierz(I, J) = 0.0
@@ -321,7 +321,7 @@ Public Class Form1_Ma
                 Next
                 o = 1
                 For I = 0 To rzadregresji - 1
-                    If lusolve(I, rzadregresji, gD, macierz) = 0 Then
+                    If lusolve(I, rzadregresji, macierzNormalna, macierz) = 0 Then
                         o = 0
                         Exit For
                     End If
@@ -335,10 +335,10 @@ Public Class Form1_Ma
                 For i = 0 To rzadregresji - 1
                     Dim przechowywuje_macierz_b As Double = 0.0
                     For j = 0 To rzadregresji - 1
-                        ' macierz is read as (j, i), transposed; gD is symmetric, so its inverse
-                        ' is too and the sum equals row i of the inverse times prD. The b values
-                        ' are the least-squares coefficients.
-                        przechowywuje_macierz_b = przechowywuje_macierz_b + (macierz(j, i) * prD(j))
+                        ' macierz is read as (j, i), transposed; macierzNormalna is symmetric, so its
+                        ' inverse is too and the sum equals row i of the inverse times wyrazyWolne. The
+                        ' b values are the least-squares coefficients.
+                        przechowywuje_macierz_b = przechowywuje_macierz_b + (macierz(j, i) * wyrazyWolne(j))
                     Next
                     b_macierzy_abc(i) = przechowywuje_macierz_b
                     MacierzOstateczna.Add(przechowywuje_macierz_b)
@@ -548,8 +548,8 @@ Public Class Form1_Ma
     ''' exchanges. Multipliers go below the diagonal (unit diagonal implied) and U sits on and above
     ''' it. Returns 0 as soon as a pivot's magnitude is below eps, for example when two lag columns
     ''' are exactly proportional; otherwise returns 1. Arrays are reference types, so ByVal still
-    ''' lets the caller's gD be overwritten, and lusolve relies on that. Example: [[4,2],[2,3]]
-    ''' becomes [[4,2],[0.5,2]].
+    ''' lets the caller's macierzNormalna be overwritten, and lusolve relies on that. Example:
+    ''' [[4,2],[2,3]] becomes [[4,2],[0.5,2]].
     ''' </summary>
     Function ludist(ByVal n As Integer, ByVal A(,) As Double) As Integer
         Dim i, j, k As Integer
@@ -886,13 +886,13 @@ Public Class Form1_Ma
             Button14.Enabled = True
         End If
 
-        Dim czyWpkowadziDane As New List(Of Double)
+        Dim zachowaneDane As New List(Of Double)
         Dim kolumna_nazwa As String
         If CheckBox1.Checked = True Then
 
 
             For i = 0 To DataGridView1.Rows.Count - 2
-                czyWpkowadziDane.Add(DataGridView1.Rows(i).Cells(0).Value)
+                zachowaneDane.Add(DataGridView1.Rows(i).Cells(0).Value)
             Next
         End If
 
@@ -928,10 +928,10 @@ Public Class Form1_Ma
 
         ' dane is refilled together with the grid so both keep the same length.
         If CheckBox1.Checked = True Then
-            For i = 0 To czyWpkowadziDane.Count - 1
+            For i = 0 To zachowaneDane.Count - 1
                 DataGridView1.Rows.Add()
-                DataGridView1.Rows(i).Cells(0).Value = czyWpkowadziDane(i)
-                dane.Add(czyWpkowadziDane(i))
+                DataGridView1.Rows(i).Cells(0).Value = zachowaneDane(i)
+                dane.Add(zachowaneDane(i))
             Next
         End If
     End Sub

@@ -120,8 +120,8 @@ Public Class Test_ar
             ' p..n-1, and the unknowns are the intercept and lags 1..p. VB array bounds are
             ' inclusive, so the arrays are (p+1) square. Example: x = 1,2,3,4 with p = 1 gives
             ' [[3,6],[6,14]] times [a,b] = [9,20], so a = 1, b = 1 and the next forecast is 5.
-            Dim tablica2(rzad_regresji, rzad_regresji) As Double
-            Dim tablica3(rzad_regresji) As Double
+            Dim macierzNormalna(rzad_regresji, rzad_regresji) As Double
+            Dim wyrazyWolne(rzad_regresji) As Double
 
             MacierzOstateczna.Clear()
 
@@ -137,27 +137,27 @@ Public Class Test_ar
             Next
 
             'tworzymy wyrazy wolne równań
-            tablica3(0) = suma
+            wyrazyWolne(0) = suma
             ' The intercept column counts the equations, n - p. With p >= n this is zero or
             ' negative and the system cannot describe the data.
-            tablica2(0, 0) = ilosc - rzad_regresji
+            macierzNormalna(0, 0) = ilosc - rzad_regresji
 
             'Definiujemy od razu macierz oznaczająca równania 1. stopnia rzędu 0
-            Dim tablica10 = New Dictionary(Of Integer, List(Of Double))
+            Dim opoznienia = New Dictionary(Of Integer, List(Of Double))
 
             For i = 1 To rzad_regresji
                 suma = 0
                 Dim lista As New List(Of Double)
-                tablica10.Add(i, New List(Of Double))
+                opoznienia.Add(i, New List(Of Double))
                 For j = i To (dane_przededycja.Count - 1)
                     lista.Add(dane_przededycja(j - i))
-                    tablica10(i).Add(dane_przededycja(j - i))
+                    opoznienia(i).Add(dane_przededycja(j - i))
                 Next
                 For j = rzad_regresji - i To (lista.Count - 1)
                     suma = suma + lista(j)
                 Next
-                tablica2(i, 0) = suma
-                tablica2(0, i) = suma
+                macierzNormalna(i, 0) = suma
+                macierzNormalna(0, i) = suma
 
 
             Next
@@ -175,7 +175,7 @@ Public Class Test_ar
                 For j = rzad_regresji - i To (lista.Count - 1)
                     suma = suma + Math.Pow(lista(j), 2)
                 Next
-                tablica2(licznik, licznik) = suma
+                macierzNormalna(licznik, licznik) = suma
                 licznik = licznik + 1
             Next
 
@@ -187,15 +187,15 @@ Public Class Test_ar
                 For j = rzad_regresji To (dane_przededycja.Count - 1)
                     suma = suma + dane_przededycja(j) * dane_przededycja(j - licznik)
                 Next
-                tablica3(licznik) = suma
+                wyrazyWolne(licznik) = suma
                 licznik = licznik + 1
             Next
 
             ' Each lag list starts at x(0) and holds x(t - i) for t = i..n-1. Dropping its first p
             ' - i items aligns every list so that position s holds x(s + p - i), that is x(t - i)
-            ' for t = s + p. tablica10(p) is already aligned and is left as it is.
+            ' for t = s + p. opoznienia(p) is already aligned and is left as it is.
             For i = 1 To rzad_regresji - 1
-                tablica10(i).RemoveRange(0, (rzad_regresji - i))
+                opoznienia(i).RemoveRange(0, (rzad_regresji - i))
             Next
 
             ' a = p - j and b = l + p - j cover every pair of lags with 1 <= a < b <= p exactly
@@ -205,35 +205,35 @@ Public Class Test_ar
                 For l = 1 To j
                     suma = 0
                     For s = 0 To dane_przededycja.Count - 1 - rzad_regresji
-                        suma = suma + (tablica10(rzad_regresji - j)(s) * tablica10(l + rzad_regresji - j)(s))
+                        suma = suma + (opoznienia(rzad_regresji - j)(s) * opoznienia(l + rzad_regresji - j)(s))
                     Next
-                    tablica2(l + rzad_regresji - j, rzad_regresji - j) = suma
-                    tablica2(rzad_regresji - j, l + rzad_regresji - j) = suma
+                    macierzNormalna(l + rzad_regresji - j, rzad_regresji - j) = suma
+                    macierzNormalna(rzad_regresji - j, l + rzad_regresji - j) = suma
                 Next
             Next
 
 
             rzad_regresji = rzad_regresji + 1
-            ' rzad_regresji now equals the system size p + 1. The inclusive bounds make tablica4
+            ' rzad_regresji now equals the system size p + 1. The inclusive bounds make odwrotna
             ' one row and one column larger than the solver uses.
-            Dim tablica4(rzad_regresji, rzad_regresji) As Double
+            Dim odwrotna(rzad_regresji, rzad_regresji) As Double
 
 
             Dim tmp_flag As Integer
 
             ' If factorisation or any column solve fails, this session adds no forecasts and no
             ' grid rows; its entry in prognozy1 holds NaN, so the sessions stay paired.
-            If ludist(rzad_regresji, tablica2) = 1 Then
+            If ludist(rzad_regresji, macierzNormalna) = 1 Then
                 For j = 0 To rzad_regresji
                     For i = 0 To rzad_regresji
-                        tablica4(j, i) = 0
+                        odwrotna(j, i) = 0
                     Next
-                    tablica4(j, j) = 1
+                    odwrotna(j, j) = 1
                 Next
 
                 tmp_flag = 1
                 For j = 0 To rzad_regresji - 1
-                    If (lusolve(j, rzad_regresji, tablica2, tablica4) = 0) Then
+                    If (lusolve(j, rzad_regresji, macierzNormalna, odwrotna) = 0) Then
                         tmp_flag = 0
                         Exit For
                     End If
@@ -250,19 +250,19 @@ Public Class Test_ar
             'Wyznaczanie kolejnej prognozy
             If tmp_flag = 1 Then
 
-                Dim ap(rzad_regresji) As Double
+                Dim wspolczynniki(rzad_regresji) As Double
 
 
-                ' The loop reads tablica4(i, j), which is the transpose of the inverse. This still
-                ' gives inverse times tablica3 because the normal matrix is symmetric, so its
-                ' inverse is symmetric too. ap(0) is the intercept and ap(i) is the weight of lag
-                ' i.
+                ' The loop reads odwrotna(i, j), which is the transpose of the inverse. This still
+                ' gives inverse times wyrazyWolne because the normal matrix is symmetric, so its
+                ' inverse is symmetric too. wspolczynniki(0) is the intercept and wspolczynniki(i) is
+                ' the weight of lag i.
                 For j = 0 To rzad_regresji - 1
                     suma = 0
                     For i = 0 To rzad_regresji - 1
-                        suma = suma + tablica4(i, j) * tablica3(i)
+                        suma = suma + odwrotna(i, j) * wyrazyWolne(i)
                     Next
-                    ap(j) = suma
+                    wspolczynniki(j) = suma
                     MacierzOstateczna.Add(suma)
                 Next
 
@@ -289,13 +289,13 @@ Public Class Test_ar
                         Dim prognozy1 As Double
 
                         'liczenie prognozy
-                        prognozy1 = ap(0)
+                        prognozy1 = wspolczynniki(0)
                         ' With rzad_regresji already raised to p + 1, i runs over lags 1..p.
                         ' prognozyOstateczne(Count - i) is the value i steps back. From the second
                         ' step on, this includes this session's own earlier forecasts, so
                         ' forecasts are recursive.
                         For i = 1 To rzad_regresji - 1
-                            prognozy1 = prognozy1 + ap(i) * prognozyOstateczne(prognozyOstateczne.Count - i)
+                            prognozy1 = prognozy1 + wspolczynniki(i) * prognozyOstateczne(prognozyOstateczne.Count - i)
                         Next
 
                         DataGridView1.Invoke(New InvokeDelegate(Sub() DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(2).Value = prognozy1))
@@ -319,9 +319,9 @@ Public Class Test_ar
                         Dim prognozy1 As Double
 
                         'liczenie prognozy
-                        prognozy1 = ap(0)
+                        prognozy1 = wspolczynniki(0)
                         For i = 1 To rzad_regresji - 1
-                            prognozy1 = prognozy1 + ap(i) * prognozyOstateczne(prognozyOstateczne.Count - i)
+                            prognozy1 = prognozy1 + wspolczynniki(i) * prognozyOstateczne(prognozyOstateczne.Count - i)
                         Next
 
                         DataGridView1.Invoke(New InvokeDelegate(Sub() DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(2).Value = prognozy1))
@@ -363,8 +363,8 @@ Public Class Test_ar
 
             rzad_regresji = NumericUpDown3.Value
             prognozyOstateczne.Clear()
-            Dim tablica2(rzad_regresji, rzad_regresji) As Double
-            Dim tablica3(rzad_regresji) As Double
+            Dim macierzNormalna(rzad_regresji, rzad_regresji) As Double
+            Dim wyrazyWolne(rzad_regresji) As Double
 
             MacierzOstateczna.Clear()
 
@@ -380,24 +380,24 @@ Public Class Test_ar
             Next
 
             'tworzymy wyrazy wolne równań
-            tablica3(0) = suma
-            tablica2(0, 0) = ilosc - rzad_regresji
+            wyrazyWolne(0) = suma
+            macierzNormalna(0, 0) = ilosc - rzad_regresji
 
-            Dim tablica10 = New Dictionary(Of Integer, List(Of Double))
+            Dim opoznienia = New Dictionary(Of Integer, List(Of Double))
 
             For i = 1 To rzad_regresji
                 suma = 0
                 Dim lista As New List(Of Double)
-                tablica10.Add(i, New List(Of Double))
+                opoznienia.Add(i, New List(Of Double))
                 For j = i To (dane_przededycja.Count - 1)
                     lista.Add(dane_przededycja(j - i))
-                    tablica10(i).Add(dane_przededycja(j - i))
+                    opoznienia(i).Add(dane_przededycja(j - i))
                 Next
                 For j = rzad_regresji - i To (lista.Count - 1)
                     suma = suma + lista(j)
                 Next
-                tablica2(i, 0) = suma
-                tablica2(0, i) = suma
+                macierzNormalna(i, 0) = suma
+                macierzNormalna(0, i) = suma
             Next
 
             'tworzymy pozostale wiersze
@@ -413,7 +413,7 @@ Public Class Test_ar
                 For j = rzad_regresji - i To (lista.Count - 1)
                     suma = suma + Math.Pow(lista(j), 2)
                 Next
-                tablica2(licznik, licznik) = suma
+                macierzNormalna(licznik, licznik) = suma
                 licznik = licznik + 1
             Next
 
@@ -424,41 +424,41 @@ Public Class Test_ar
                 For j = rzad_regresji To (dane_przededycja.Count - 1)
                     suma = suma + dane_przededycja(j) * dane_przededycja(j - licznik)
                 Next
-                tablica3(licznik) = suma
+                wyrazyWolne(licznik) = suma
                 licznik = licznik + 1
             Next
 
             For i = 1 To rzad_regresji - 1
-                tablica10(i).RemoveRange(0, (rzad_regresji - i))
+                opoznienia(i).RemoveRange(0, (rzad_regresji - i))
             Next
 
             For j = 0 To rzad_regresji - 1
                 For l = 1 To j
                     suma = 0
                     For s = 0 To dane_przededycja.Count - 1 - rzad_regresji
-                        suma = suma + (tablica10(rzad_regresji - j)(s) * tablica10(l + rzad_regresji - j)(s))
+                        suma = suma + (opoznienia(rzad_regresji - j)(s) * opoznienia(l + rzad_regresji - j)(s))
                     Next
-                    tablica2(l + rzad_regresji - j, rzad_regresji - j) = suma
-                    tablica2(rzad_regresji - j, l + rzad_regresji - j) = suma
+                    macierzNormalna(l + rzad_regresji - j, rzad_regresji - j) = suma
+                    macierzNormalna(rzad_regresji - j, l + rzad_regresji - j) = suma
                 Next
             Next
 
             rzad_regresji = rzad_regresji + 1
-            Dim tablica4(rzad_regresji, rzad_regresji) As Double
+            Dim odwrotna(rzad_regresji, rzad_regresji) As Double
 
             Dim tmp_flag As Integer
 
-            If ludist(rzad_regresji, tablica2) = 1 Then
+            If ludist(rzad_regresji, macierzNormalna) = 1 Then
                 For j = 0 To rzad_regresji
                     For i = 0 To rzad_regresji
-                        tablica4(j, i) = 0
+                        odwrotna(j, i) = 0
                     Next
-                    tablica4(j, j) = 1
+                    odwrotna(j, j) = 1
                 Next
 
                 tmp_flag = 1
                 For j = 0 To rzad_regresji - 1
-                    If (lusolve(j, rzad_regresji, tablica2, tablica4) = 0) Then
+                    If (lusolve(j, rzad_regresji, macierzNormalna, odwrotna) = 0) Then
                         tmp_flag = 0
                         Exit For
                     End If
@@ -472,14 +472,14 @@ Public Class Test_ar
 
             If tmp_flag = 1 Then
 
-                Dim ap(rzad_regresji) As Double
+                Dim wspolczynniki(rzad_regresji) As Double
 
                 For j = 0 To rzad_regresji - 1
                     suma = 0
                     For i = 0 To rzad_regresji - 1
-                        suma = suma + tablica4(i, j) * tablica3(i)
+                        suma = suma + odwrotna(i, j) * wyrazyWolne(i)
                     Next
-                    ap(j) = suma
+                    wspolczynniki(j) = suma
                     MacierzOstateczna.Add(suma)
                 Next
 
@@ -496,9 +496,9 @@ Public Class Test_ar
                     Dim prognozy1 As Double
 
                     'liczenie prognozy
-                    prognozy1 = ap(0)
+                    prognozy1 = wspolczynniki(0)
                     For i = 1 To rzad_regresji - 1
-                        prognozy1 = prognozy1 + ap(i) * prognozyOstateczne(prognozyOstateczne.Count - i)
+                        prognozy1 = prognozy1 + wspolczynniki(i) * prognozyOstateczne(prognozyOstateczne.Count - i)
                     Next
 
                     DataGridView1.Invoke(New InvokeDelegate(Sub() DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(2).Value = prognozy1))
@@ -542,8 +542,8 @@ Public Class Test_ar
     ''' <summary>
     ''' In-place LU factorisation without pivoting. U is stored on and above the diagonal, and the
     ''' multipliers of a unit lower L are stored below it. A pivot whose magnitude is below eps
-    ''' returns 0 and leaves A part-factored. tablica2 no longer holds the normal matrix after this
-    ''' call.
+    ''' returns 0 and leaves A part-factored. macierzNormalna no longer holds the normal matrix
+    ''' after this call.
     ''' </summary>
     Public Function ludist(n As Integer, A As Double(,)) As Integer
 
@@ -867,8 +867,8 @@ Public Class Test_ar
                         rzad_regresji = r
 
                         prognozyOstateczne.Clear()
-                        Dim tablica2(rzad_regresji, rzad_regresji) As Double
-                        Dim tablica3(rzad_regresji) As Double
+                        Dim macierzNormalna(rzad_regresji, rzad_regresji) As Double
+                        Dim wyrazyWolne(rzad_regresji) As Double
 
                         MacierzOstateczna.Clear()
 
@@ -883,25 +883,25 @@ Public Class Test_ar
                         Next
 
                         'tworzymy wyrazy wolne równań
-                        tablica3(0) = suma
-                        tablica2(0, 0) = ilosc - rzad_regresji
+                        wyrazyWolne(0) = suma
+                        macierzNormalna(0, 0) = ilosc - rzad_regresji
 
                         'Definiujemy od razu macierz oznaczająca równania 1. stopnia rzędu 0
-                        Dim tablica10 = New Dictionary(Of Integer, List(Of Double))
+                        Dim opoznienia = New Dictionary(Of Integer, List(Of Double))
 
                         For i = 1 To rzad_regresji
                             suma = 0
                             Dim lista As New List(Of Double)
-                            tablica10.Add(i, New List(Of Double))
+                            opoznienia.Add(i, New List(Of Double))
                             For j = i To (dane_przededycja.Count - 1)
                                 lista.Add(dane_przededycja(j - i))
-                                tablica10(i).Add(dane_przededycja(j - i))
+                                opoznienia(i).Add(dane_przededycja(j - i))
                             Next
                             For j = rzad_regresji - i To (lista.Count - 1)
                                 suma = suma + lista(j)
                             Next
-                            tablica2(i, 0) = suma
-                            tablica2(0, i) = suma
+                            macierzNormalna(i, 0) = suma
+                            macierzNormalna(0, i) = suma
 
 
                         Next
@@ -919,7 +919,7 @@ Public Class Test_ar
                             For j = rzad_regresji - i To (lista.Count - 1)
                                 suma = suma + Math.Pow(lista(j), 2)
                             Next
-                            tablica2(licznik, licznik) = suma
+                            macierzNormalna(licznik, licznik) = suma
                             licznik = licznik + 1
                         Next
 
@@ -931,43 +931,43 @@ Public Class Test_ar
                             For j = rzad_regresji To (dane_przededycja.Count - 1)
                                 suma = suma + dane_przededycja(j) * dane_przededycja(j - licznik)
                             Next
-                            tablica3(licznik) = suma
+                            wyrazyWolne(licznik) = suma
                             licznik = licznik + 1
                         Next
 
                         For i = 1 To rzad_regresji - 1
-                            tablica10(i).RemoveRange(0, (rzad_regresji - i))
+                            opoznienia(i).RemoveRange(0, (rzad_regresji - i))
                         Next
 
                         For j = 0 To rzad_regresji - 1
                             For l = 1 To j
                                 suma = 0
                                 For s = 0 To dane_przededycja.Count - 1 - rzad_regresji
-                                    suma = suma + (tablica10(rzad_regresji - j)(s) * tablica10(l + rzad_regresji - j)(s))
+                                    suma = suma + (opoznienia(rzad_regresji - j)(s) * opoznienia(l + rzad_regresji - j)(s))
                                 Next
-                                tablica2(l + rzad_regresji - j, rzad_regresji - j) = suma
-                                tablica2(rzad_regresji - j, l + rzad_regresji - j) = suma
+                                macierzNormalna(l + rzad_regresji - j, rzad_regresji - j) = suma
+                                macierzNormalna(rzad_regresji - j, l + rzad_regresji - j) = suma
                             Next
                         Next
 
 
                         rzad_regresji = rzad_regresji + 1
-                        Dim tablica4(rzad_regresji, rzad_regresji) As Double
+                        Dim odwrotna(rzad_regresji, rzad_regresji) As Double
 
 
                         Dim tmp_flag As Integer
 
-                        If ludist(rzad_regresji, tablica2) = 1 Then
+                        If ludist(rzad_regresji, macierzNormalna) = 1 Then
                             For j = 0 To rzad_regresji
                                 For i = 0 To rzad_regresji
-                                    tablica4(j, i) = 0
+                                    odwrotna(j, i) = 0
                                 Next
-                                tablica4(j, j) = 1
+                                odwrotna(j, j) = 1
                             Next
 
                             tmp_flag = 1
                             For j = 0 To rzad_regresji - 1
-                                If (lusolve(j, rzad_regresji, tablica2, tablica4) = 0) Then
+                                If (lusolve(j, rzad_regresji, macierzNormalna, odwrotna) = 0) Then
                                     tmp_flag = 0
                                     Exit For
                                 End If
@@ -984,15 +984,15 @@ Public Class Test_ar
                         'Wyznaczanie kolejnej prognozy
                         If tmp_flag = 1 Then
 
-                            Dim ap(rzad_regresji) As Double
+                            Dim wspolczynniki(rzad_regresji) As Double
 
 
                             For j = 0 To rzad_regresji - 1
                                 suma = 0
                                 For i = 0 To rzad_regresji - 1
-                                    suma = suma + tablica4(i, j) * tablica3(i)
+                                    suma = suma + odwrotna(i, j) * wyrazyWolne(i)
                                 Next
-                                ap(j) = suma
+                                wspolczynniki(j) = suma
                                 MacierzOstateczna.Add(suma)
                             Next
 
@@ -1008,9 +1008,9 @@ Public Class Test_ar
                                 Dim prognozy1 As Double
 
                                 'liczenie prognozy
-                                prognozy1 = ap(0)
+                                prognozy1 = wspolczynniki(0)
                                 For i = 1 To rzad_regresji - 1
-                                    prognozy1 = prognozy1 + ap(i) * prognozyOstateczne(prognozyOstateczne.Count - i)
+                                    prognozy1 = prognozy1 + wspolczynniki(i) * prognozyOstateczne(prognozyOstateczne.Count - i)
                                 Next
 
 
