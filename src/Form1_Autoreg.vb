@@ -567,7 +567,7 @@ Public Class Form1_Autoreg
 
                 If flaga = 1 Then
 
-                    Dim temp(rzadregresji) As Double
+                    Dim wspolczynniki(rzadregresji) As Double
 
                     ' result is read transposed (j, i). This gives A⁻¹·b only because the normal
                     ' matrix is symmetric, so its inverse is too. Keep both triangles of macierz
@@ -577,7 +577,7 @@ Public Class Form1_Autoreg
                         For j As Integer = 0 To rzadregresji - 1
                             suma4 += result(j, i) * macierzAB(j)
                         Next
-                        temp(i) = suma4
+                        wspolczynniki(i) = suma4
                         ' Coefficients in order a0 (intercept), a1..aq (lags 1..q). The forecast
                         ' code and the coefficient export both depend on this order.
                         MacierzOstateczna.Add(suma4)
@@ -586,7 +586,7 @@ Public Class Form1_Autoreg
 
                     For h As Integer = 0 To rzadregresji - 1
 
-                        TextBox2.Text += "a" + h.ToString + "=" + Math.Round(temp(h), 7).ToString + vbTab
+                        TextBox2.Text += "a" + h.ToString + "=" + Math.Round(wspolczynniki(h), 7).ToString + vbTab
 
                     Next
 
@@ -603,11 +603,11 @@ Public Class Form1_Autoreg
                     For x As Integer = 0 To DataGridView1.Rows.Count - 1 - rzadregresji
 
                         Dim suma8 As Double = 0
-                        suma8 = temp(0)
+                        suma8 = wspolczynniki(0)
 
                         For j As Integer = 1 To rzadregresji - 1
 
-                            suma8 += (temp(j) * row0(j)(x))
+                            suma8 += (wspolczynniki(j) * row0(j)(x))
 
                         Next
                         ' Row rzadregresji - 1 + x equals q + x because rzadregresji is q+1 at
@@ -681,14 +681,14 @@ Public Class Form1_Autoreg
                             ' 1-based count.
                             DataGridView2.Rows(i - 1).Cells(0).Value = (kk) + i
 
-                            Dim prog As Double = temp(0)
+                            Dim prog As Double = wspolczynniki(0)
 
                             ' Multi-step forecast: each step uses the last q entries of
                             ' prognozyOstateczne and then appends itself. Later steps feed on
                             ' earlier forecasts rather than on observations.
                             For g As Integer = 1 To rzadregresji - 1
 
-                                prog += (temp(g) * prognozyOstateczne(prognozyOstateczne.Count - g))
+                                prog += (wspolczynniki(g) * prognozyOstateczne(prognozyOstateczne.Count - g))
 
                             Next
 
@@ -727,11 +727,11 @@ Public Class Form1_Autoreg
                             ' differences, as Button12 took them away. Each new level is
                             ' appended, so the next step chains on it.
                             Dim prog_roznicowanie As Double = KotwicaPoziomu(prognozyOstateczne_doroznicowania, poziomRoznicowania)
-                            Dim prog As Double = temp(0)
+                            Dim prog As Double = wspolczynniki(0)
 
                             For g As Integer = 1 To rzadregresji - 1
 
-                                prog += (temp(g) * prognozyOstateczne(prognozyOstateczne.Count - g))
+                                prog += (wspolczynniki(g) * prognozyOstateczne(prognozyOstateczne.Count - g))
 
                             Next
 

@@ -307,7 +307,7 @@ Public Class Form1_Ma
                 liczba = liczba + 1
             Next
             Dim macierz(rzadregresji, rzadregresji) As Double
-            Dim o As Integer
+            Dim flaga As Integer
             ' ludist overwrites macierzNormalna with its LU factors, so macierzNormalna no longer holds
             ' the cross-products after this call.
             If ludist(rzadregresji, macierzNormalna) = 1 Then
@@ -319,18 +319,18 @@ Public Class Form1_Ma
                     Next
                     macierz(I, I) = 1.0
                 Next
-                o = 1
+                flaga = 1
                 For I = 0 To rzadregresji - 1
                     If lusolve(I, rzadregresji, macierzNormalna, macierz) = 0 Then
-                        o = 0
+                        flaga = 0
                         Exit For
                     End If
                 Next
             Else
-                o = 0
+                flaga = 0
 
             End If
-            If (o = 1) Then
+            If (flaga = 1) Then
                 Dim b_macierzy_abc(rzadregresji - 1) As Double
                 For i = 0 To rzadregresji - 1
                     Dim przechowywuje_macierz_b As Double = 0.0
