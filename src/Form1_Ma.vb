@@ -306,22 +306,22 @@ Public Class Form1_Ma
                 wyrazyWolne(liczba - 1) = suma_iloczynow_y
                 liczba = liczba + 1
             Next
-            Dim macierz(rzadregresji, rzadregresji) As Double
+            Dim odwrotna(rzadregresji, rzadregresji) As Double
             Dim flaga As Integer
             ' ludist overwrites macierzNormalna with its LU factors, so macierzNormalna no longer holds
             ' the cross-products after this call.
             If ludist(rzadregresji, macierzNormalna) = 1 Then
-                ' Starting from the identity makes the column-by-column solve turn macierz into
+                ' Starting from the identity makes the column-by-column solve turn odwrotna into
                 ' the inverse of macierzNormalna.
                 For I = 0 To rzadregresji
                     For J = 0 To rzadregresji
-                        macierz(I, J) = 0.0
+                        odwrotna(I, J) = 0.0
                     Next
-                    macierz(I, I) = 1.0
+                    odwrotna(I, I) = 1.0
                 Next
                 flaga = 1
                 For I = 0 To rzadregresji - 1
-                    If lusolve(I, rzadregresji, macierzNormalna, macierz) = 0 Then
+                    If lusolve(I, rzadregresji, macierzNormalna, odwrotna) = 0 Then
                         flaga = 0
                         Exit For
                     End If
@@ -335,10 +335,10 @@ Public Class Form1_Ma
                 For i = 0 To rzadregresji - 1
                     Dim przechowywuje_macierz_b As Double = 0.0
                     For j = 0 To rzadregresji - 1
-                        ' macierz is read as (j, i), transposed; macierzNormalna is symmetric, so its
+                        ' odwrotna is read as (j, i), transposed; macierzNormalna is symmetric, so its
                         ' inverse is too and the sum equals row i of the inverse times wyrazyWolne. The
                         ' b values are the least-squares coefficients.
-                        przechowywuje_macierz_b = przechowywuje_macierz_b + (macierz(j, i) * wyrazyWolne(j))
+                        przechowywuje_macierz_b = przechowywuje_macierz_b + (odwrotna(j, i) * wyrazyWolne(j))
                     Next
                     b_macierzy_abc(i) = przechowywuje_macierz_b
                     MacierzOstateczna.Add(przechowywuje_macierz_b)
